@@ -1,0 +1,7 @@
+namespace AxVRDEditOCXLib
+{
+    /// <summary>
+    /// Handlers must accept any object as the sender alongside this argument type.
+    /// </summary>
+    public delegate void _DVRDEditOCXEvents_VideoPositionChangedEventHandler(object sender, _DVRDEditOCXEvents_VideoPositionChangedEvent e);
+}

@@ -1,0 +1,64 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rolOpenFile As Jaltelin.RolloverControl
+    Friend WithEvents rolSaveFile As Jaltelin.RolloverControl
+    Friend WithEvents rolExportSeg As Jaltelin.RolloverControl
+    Friend WithEvents rolCueIn As Jaltelin.RolloverControl
+    Friend WithEvents rolCueOut As Jaltelin.RolloverControl
+    Friend WithEvents rolSegBegin As Jaltelin.RolloverControl
+    Friend WithEvents rolBack3 As Jaltelin.RolloverControl
+    Friend WithEvents rolBack2 As Jaltelin.RolloverControl
+    Friend WithEvents rolBack1 As Jaltelin.RolloverControl
+    Friend WithEvents rolBack0 As Jaltelin.RolloverControl
+    Friend WithEvents rolPlay As Jaltelin.RolloverControl
+    Friend WithEvents rolForward0 As Jaltelin.RolloverControl
+    Friend WithEvents rolForward1 As Jaltelin.RolloverControl
+    Friend WithEvents rolForward2 As Jaltelin.RolloverControl
+    Friend WithEvents rolForward3 As Jaltelin.RolloverControl
+    Friend WithEvents rolSegEnd As Jaltelin.RolloverControl
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AdDetectiveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VumControlLeft As Jaltelin.VumControl
+    Friend WithEvents VumControlRight As Jaltelin.VumControl
+    Friend WithEvents SliderVum As Jaltelin.SliderVL
+    Friend WithEvents rolMute As Jaltelin.RolloverControl
+    Friend WithEvents GroupBoxSeg As System.Windows.Forms.GroupBox
+    Friend WithEvents rolDeleteSeg As Jaltelin.RolloverControl
+    Friend WithEvents rolSaveSeg As Jaltelin.RolloverControl
+    Friend WithEvents OpenFileDialogMediaFile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents TimerMeterUpdate As System.Windows.Forms.Timer
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents labCurrent As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents meterSegDur As System.Windows.Forms.Label
+    Friend WithEvents ActivationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenVideoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveVideoWMetadataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveVideoWMetadataAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveSegmentsAsFilesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RedoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreferencesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveAsNewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents JumpToInPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents JumpToOutPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents GoToTimecodeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QuickFixToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowVideoProgramInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+End Class
