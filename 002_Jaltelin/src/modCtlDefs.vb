@@ -442,6 +442,7 @@ Module modCtlDefs
     Public RwDisplayRed As Color = Color.FromArgb(255, 65, 65)
     Public RwDisplayLightYellow As Color = Color.FromArgb(255, 255, 170)
     Public RwDisplayLightBlue As Color = Color.FromArgb(127, 191, 255)
+    Public RwDisplayGreen As Color = Color.FromArgb(65, 255, 65)
     Public RwBgndPrep As Color = Color.FromArgb(20, 20, 90)
 
     ''' <summary>

@@ -564,7 +564,7 @@ Partial Public Class FormMain
     ''' Moving the slider always cancels mute. The value is kept in currentVum so that unmuting can
     ''' restore it.
     ''' </summary>
-    Private Sub SliderVum_Change(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub SliderVum_Change(ByVal Sender As Object, ByVal e As System.EventArgs) Handles SliderVum.Change
         Dim vum As UInt16
         vum = SliderVum.RwScrollValue
         mute = 0
@@ -588,7 +588,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub TimerMeterUpdate_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TimerMeterUpdate_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerMeterUpdate.Tick
 
         ' While a timecode field has focus, the displays show dashes and the rest of the tick is
         ' skipped. This leaves the field's text alone while it is being edited.

@@ -473,11 +473,6 @@ Partial Public Class FormMain
         exportSeg()
     End Sub
 
-    Private Sub openFileAgain(ByVal strPath As String)
-        openFile(strPath)
-        setupCtrl()
-    End Sub
-
     Private Sub TimerOpenFile_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerOpenFile.Tick
         TimerOpenFile.Enabled = False
         ' Reopens the file just saved via the dialog's FileName. Reopening drops the cut list, so
@@ -513,7 +508,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub AxVRDEditOCX1_DragAndDropFiles(ByVal sender As System.Object, ByVal e As AxVRDEditOCXLib._DVRDEditOCXEvents_DragAndDropFilesEvent)
+    Private Sub AxVRDEditOCX1_DragAndDropFiles(ByVal sender As System.Object, ByVal e As AxVRDEditOCXLib._DVRDEditOCXEvents_DragAndDropFilesEvent) Handles AxVRDEditOCX1.DragAndDropFiles
         Dim szFileList As String = e.szFileList
         If szFileList.Count > 0 Then
             Try
@@ -692,7 +687,7 @@ Partial Public Class FormMain
     End Function
 
 
-    Private Sub tmCurrent_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub tmCurrent_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tmCurrent.KeyDown
         If e.KeyCode = Keys.Enter Then
             Dim setCurrent As ULong = timeFrameToPosition(Me.tmCurrent.Text)
             Dim currentPos As ULong = Me.AxVRDEditOCX1.NavigationSetPosition(setCurrent + 100000)
@@ -709,12 +704,12 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub tmTotal_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tmTotal_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmTotal.GotFocus
         ' Focus is sent straight back to the player, so the total-time box cannot be edited.
         Me.AxVRDEditOCX1.Focus()
     End Sub
 
-    Private Sub tmDuration_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub tmDuration_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tmDuration.KeyDown
         If e.KeyCode = Keys.Enter Then
             Dim toDs As ULong = timeFrameToPosition(Me.tmDuration.Text)
             ' The typed duration is measured from the current start position.
@@ -737,7 +732,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub tmIn_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub tmIn_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tmIn.KeyDown
         If e.KeyCode = Keys.Enter Then
             Dim setIn As ULong = timeFrameToPosition(Me.tmIn.Text)
             Dim currentPos As ULong = Me.AxVRDEditOCX1.NavigationSetStartPos(setIn + 100000)

@@ -4,7 +4,7 @@ Imports System.Threading
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub tmOut_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub tmOut_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tmOut.KeyDown
         If e.KeyCode = Keys.Return Then
             'get the end time
             Dim iTimeVal As ULong = timeFrameToPosition(tmOut.Text)

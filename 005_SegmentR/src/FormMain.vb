@@ -167,4 +167,24 @@ Partial Public Class FormMain
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' Makes this window the one the modules save and show, restores its saved size, reads the
+    ''' stored demo state and starts the timecode display and the licence check.
+    ''' </summary>
+    Private Sub FormMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        modLoadSave.form1 = Me
+        modFunction.frmMain = Me
+        Me.Width = formWidth
+        Me.Height = formHeight
+
+        ResourcePath = appFolder & "Resource"
+        GetTSSettings()
+        FilterTS = TimeSpan.FromMinutes(DEMO_PERIOD_MINUTES)
+
+        TimerMeterUpdate.Enabled = True
+        timerSlow.Enabled = True
+        setupCtrl()
+        checkLicense()
+    End Sub
+
 End Class

@@ -1,0 +1,28 @@
+''' <summary>Starts FormMain as Program.vb does, with its data folder in a new temporary folder.</summary>
+Module Main
+    Public Function Start(Optional folder As String = Nothing) As FormMain
+        If folder Is Nothing Then
+            folder = Path.Combine(Path.GetTempPath(), "srapp" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(Path.Combine(folder, "Resource", "Temp"))
+        End If
+        appFolder = folder & "\"
+        loadDefault()
+        loadAppData()
+        Dim form As New FormMain
+        form.Show()
+        Pump(300)
+        Return form
+    End Function
+
+    ''' <summary>Opens a file by dropping it on the window, as a user does.</summary>
+    Public Sub Drop(form As FormMain, file As String)
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {file})
+        CallMethod(form, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+    End Sub
+
+    Public Sub Quit(form As FormMain)
+        Answer(DialogResult.No)
+        form.Close()
+        form.Dispose()
+    End Sub
+End Module

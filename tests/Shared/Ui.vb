@@ -1,0 +1,120 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+''' <summary>
+''' Test helpers: every form lives on one STA thread, private members are reached by reflection,
+''' and modal boxes are answered from a timer.
+''' </summary>
+Public Module Ui
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private uiThread As Thread
+    Public ReadOnly Shown As New List(Of String)
+
+    ''' <summary>Runs the body on the shared UI thread and rethrows what it throws.</summary>
+    Public Sub Run(body As Action)
+        If uiThread Is Nothing Then
+            uiThread = New Thread(Sub()
+                                      For Each item In work.GetConsumingEnumerable()
+                                          item()
+                                      Next
+                                  End Sub)
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.IsBackground = True
+            uiThread.Start()
+        End If
+        Dim failure As ExceptionDispatchInfo = Nothing
+        Dim done As New ManualResetEventSlim
+        work.Add(Sub()
+                     Try
+                         body()
+                     Catch ex As Exception
+                         failure = ExceptionDispatchInfo.Capture(ex)
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        done.Wait()
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds or the time is up; returns the condition.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until As Date = Date.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Thread.Sleep(10)
+        Loop While Date.Now < until
+        Return condition()
+    End Function
+
+    Public Sub Pump(ms As Integer)
+        WaitFor(Function() False, ms)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal window (message box or dialog) with the result, after the optional
+    ''' step has run on it. Its text is kept in Shown.
+    ''' </summary>
+    Public Sub Answer(result As DialogResult, Optional stepOnForm As Action(Of Form) = Nothing)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        AddHandler timer.Tick, Sub()
+                                   Dim modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not before.Contains(f))
+                                   If modal Is Nothing Then Return
+                                   timer.Stop()
+                                   Dim text = Field(modal, "msgbox_text")
+                                   Shown.Add(If(text, modal.Text))
+                                   If stepOnForm IsNot Nothing Then stepOnForm(modal)
+                                   modal.DialogResult = result
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Public Function Field(target As Object, name As String) As Object
+        Dim t = target.GetType()
+        While t IsNot Nothing
+            Dim f = t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If f IsNot Nothing Then Return f.GetValue(target)
+            t = t.BaseType
+        End While
+        Return Nothing
+    End Function
+
+    ''' <summary>Calls a method by name, private ones included.</summary>
+    Public Function CallMethod(target As Object, name As String, ParamArray args() As Object) As Object
+        Dim methods = target.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Where(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length)
+        Try
+            Return methods.First().Invoke(target, args)
+        Catch ex As TargetInvocationException
+            ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>Clicks a control as the mouse does: Click, then MouseClick.</summary>
+    Public Sub Click(control As Control, Optional button As MouseButtons = MouseButtons.Left)
+        CallMethod(control, "OnClick", EventArgs.Empty)
+        CallMethod(control, "OnMouseClick", New MouseEventArgs(button, 1, 1, 1, 0))
+    End Sub
+
+    ''' <summary>A file of the given bytes in a new temporary folder.</summary>
+    Public Function MakeFile(name As String, data As Byte()) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "srt" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim file = Path.Combine(folder, name)
+        IO.File.WriteAllBytes(file, data)
+        Return file
+    End Function
+
+    ''' <summary>Video bytes for the stand-in control: one second is 1,000,000 bytes.</summary>
+    Public Function Video(seconds As Double, Optional fill As Byte = 100) As Byte()
+        Dim data(CInt(seconds * 1000000) - 1) As Byte
+        For i = 0 To data.Length - 1
+            data(i) = fill
+        Next
+        Return data
+    End Function
+End Module
