@@ -21,6 +21,8 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 2
 fi
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+# A home of their own keeps the tests' stored settings and data apart from the user's.
+export HOME=$(mktemp -d)
 passed=0 failed=0
 for dll in tests/bin/*.Tests.dll; do
   out=$(timeout 1200 mono "$runner" "$dll" -parallel none -noshadow 2>&1)

@@ -171,7 +171,7 @@ namespace AxVRDEditOCXLib
 
         public bool FileOpen(string szFilename)
         {
-            if (string.IsNullOrEmpty(szFilename) || !File.Exists(szFilename))
+            if (string.IsNullOrEmpty(szFilename) || !File.Exists(szFilename) || new FileInfo(szFilename).Length == 0)
                 return false;
             FileClose();
             path = szFilename;

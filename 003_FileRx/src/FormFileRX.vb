@@ -29,6 +29,29 @@ Public Class FormFileRX
         AddHandler Load, AddressOf FormFileRX_Load
     End Sub
 
+    ''' <summary>
+    ''' Reads the settings from the folder SegmentR shares, the stored demo state and the licence,
+    ''' asks for the folders on first use, and starts the watch and demo timers.
+    ''' </summary>
+    Private Sub FormFileRX_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        appFolder = System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) + "\JALTELIN\SegmentR\"
+        loadDefault()
+        loadAppData()
+        ResourcePath = appFolder & "Resource"
+        GetTSSettings()
+        FilterTS = TimeSpan.FromMinutes(DEMO_PERIOD_MINUTES)
+        modFunction.frmFileRX = Me
+        AddHandler My.Application.StartupNextInstance, AddressOf MyApplication_StartupNextInstance
+
+        licenseMode = AxVRDEditOCX1.HelperGetLicenseModuleStatus("")
+        If Not haveLegalSettingFolders() Then
+            DialogNewUser.ShowDialog()
+        End If
+
+        timerWatchFolder.Enabled = True
+        timerSlow.Enabled = True
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearLog.Click
         Me.txtboxLogs.Text = ""
     End Sub
@@ -206,7 +229,7 @@ Public Class FormFileRX
 
     End Sub
 
-    Sub OutputStatusUpdate(ByVal sender As Object, ByVal e As _DVRDEditOCXEvents_OutputStatusUpdateEvent)
+    Sub OutputStatusUpdate(ByVal sender As Object, ByVal e As _DVRDEditOCXEvents_OutputStatusUpdateEvent) Handles AxVRDEditOCX1.OutputStatusUpdate
         percentProgress = e.iPercent
     End Sub
 

@@ -1,0 +1,85 @@
+Public Class WatchTests
+
+    <Fact>
+    Public Sub AWatchedFileEndsInOutputWithTheOriginalInArchive()
+        Run(Sub()
+                Dim form = Start(Sub() IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "show.mpg"), Video(0.5)))
+                Dim before = dpfs
+                Assert.True(WaitFor(Function() IO.File.Exists(Path.Combine(Folder("Archive"), "show.mpg")), 15000), form.txtboxLogs.Text)
+                Assert.Equal(500000L, New FileInfo(Path.Combine(Folder("Output"), "show.mpg")).Length)
+                Assert.Empty(Directory.GetFiles(Folder("Watch")))
+                Assert.Equal(before - 1, dpfs)
+                Assert.Contains("Finished process file", form.txtboxLogs.Text)
+                Assert.Contains("Finished process file", IO.File.ReadAllText(Path.Combine(Folder("Log"), "log_" & Date.Today.ToString("yyyy-MM-dd") & ".txt")))
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFileTheControlCannotOpenEndsInError()
+        Run(Sub()
+                Dim form = Start(Sub() IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "broken.mpg"), New Byte() {}))
+                Assert.True(WaitFor(Function() IO.File.Exists(Path.Combine(Folder("Error"), "broken.mpg")), 15000))
+                Assert.Empty(Directory.GetFiles(Folder("Output")))
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ADvdFolderGivesOneOutputATitleSet()
+        Run(Sub()
+                Dim form = Start(Sub()
+                                     Dim ts = Path.Combine(Folder("Watch"), "Movie", "VIDEO_TS")
+                                     Directory.CreateDirectory(ts)
+                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_0.VOB"), Video(0.1))
+                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_1.VOB"), Video(0.2))
+                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_2.VOB"), Video(0.3))
+                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_02_1.VOB"), Video(0.4))
+                                 End Sub)
+                Assert.True(WaitFor(Function() Directory.Exists(Path.Combine(Folder("Archive"), "Movie")), 30000))
+                Assert.Equal(500000L, New FileInfo(Path.Combine(Folder("Output"), "Movie_01.mpg")).Length)
+                Assert.Equal(400000L, New FileInfo(Path.Combine(Folder("Output"), "Movie_02.mpg")).Length)
+                Assert.Equal(2, Directory.GetFiles(Folder("Output")).Length)
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThePurgeDeletesOldArchivedItemsAndKeepsYoungOnes()
+        Run(Sub()
+                Dim form = Start(Sub()
+                                     timeToDeleteArcFile = 2 : timeUnitToDeleteArcFile = 0
+                                     IO.File.WriteAllBytes(Path.Combine(Folder("Archive"), "old.mpg"), Video(0.1))
+                                     IO.File.SetLastWriteTime(Path.Combine(Folder("Archive"), "old.mpg"), Date.Now.AddDays(-3))
+                                     Directory.CreateDirectory(Path.Combine(Folder("Archive"), "OldDvd"))
+                                     Directory.SetLastWriteTime(Path.Combine(Folder("Archive"), "OldDvd"), Date.Now.AddDays(-3))
+                                     IO.File.WriteAllBytes(Path.Combine(Folder("Archive"), "young.mpg"), Video(0.1))
+                                     IO.File.SetLastWriteTime(Path.Combine(Folder("Archive"), "young.mpg"), Date.Now.AddDays(-1))
+                                     IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "new.mpg"), Video(0.1))
+                                 End Sub)
+                Assert.True(WaitFor(Function() form.txtboxLogs.Text.Contains("Finish checking on Arch folder."), 15000))
+                Assert.False(IO.File.Exists(Path.Combine(Folder("Archive"), "old.mpg")))
+                Assert.False(Directory.Exists(Path.Combine(Folder("Archive"), "OldDvd")))
+                Assert.True(IO.File.Exists(Path.Combine(Folder("Archive"), "young.mpg")))
+                Assert.True(IO.File.Exists(Path.Combine(Folder("Archive"), "new.mpg")))
+
+                timeUnitToDeleteArcFile = 2
+                IO.File.SetLastWriteTime(Path.Combine(Folder("Archive"), "young.mpg"), Date.Now.AddDays(-30))
+                form.clearArchFolder()
+                Assert.True(IO.File.Exists(Path.Combine(Folder("Archive"), "young.mpg")))
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheDemoStopsProcessingAtZero()
+        Run(Sub()
+                Dim form = Start(Sub() IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "show.mpg"), Video(0.1)))
+                dpfs = 0
+                Pump(3000)
+                Assert.True(IO.File.Exists(Path.Combine(Folder("Watch"), "show.mpg")))
+                Assert.Empty(Directory.GetFiles(Folder("Output")))
+                Quit(form)
+            End Sub)
+    End Sub
+End Class
