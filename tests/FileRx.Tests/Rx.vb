@@ -14,6 +14,7 @@ Module Rx
             Directory.CreateDirectory(Path.Combine(root, name))
         Next
         loadDefault()
+        videoCodec = 0 : bVideoTranscode = 0 : timeToDeleteArcFile = 0 : timeUnitToDeleteArcFile = 0
         watchFolder = Path.Combine(root, "Watch")
         OutputFolder = Path.Combine(root, "Output")
         archiveFolder = Path.Combine(root, "Archive")

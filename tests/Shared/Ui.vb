@@ -55,23 +55,39 @@ Public Module Ui
     End Sub
 
     ''' <summary>
-    ''' Answers the next modal window (message box or dialog) with the result, after the optional
-    ''' step has run on it. Its text is kept in Shown.
+    ''' Answers the modal windows (message boxes or dialogs) in the order asked, each with its result
+    ''' after its optional step has run on it. Its text is kept in Shown.
     ''' </summary>
     Public Sub Answer(result As DialogResult, Optional stepOnForm As Action(Of Form) = Nothing)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
-        AddHandler timer.Tick, Sub()
-                                   Dim modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not before.Contains(f))
-                                   If modal Is Nothing Then Return
-                                   timer.Stop()
-                                   Dim text = Field(modal, "msgbox_text")
-                                   Shown.Add(If(text, modal.Text))
-                                   If stepOnForm IsNot Nothing Then stepOnForm(modal)
-                                   modal.DialogResult = result
-                               End Sub
-        timer.Start()
+        answers.Enqueue(Tuple.Create(result, stepOnForm))
+        If answerTimer IsNot Nothing Then Return
+        answerTimer = New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler answerTimer.Tick, Sub()
+                                         If answers.Count = 0 Then Return
+                                         Dim modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
+                                         If modal Is Nothing Then Return
+                                         answered.Add(modal)
+                                         Dim hidden As EventHandler = Nothing
+                                         hidden = Sub()
+                                                      answered.Remove(modal)
+                                                      RemoveHandler modal.VisibleChanged, hidden
+                                                  End Sub
+                                         AddHandler modal.VisibleChanged, hidden
+                                         Dim answer = answers.Dequeue()
+                                         Dim text = Field(modal, "msgbox_text")
+                                         Shown.Add(If(text, modal.Text))
+                                         ' Run outside the tick, so a window the step opens can be answered too.
+                                         modal.BeginInvoke(New Action(Sub()
+                                                                          If answer.Item2 IsNot Nothing Then answer.Item2.Invoke(modal)
+                                                                          modal.DialogResult = answer.Item1
+                                                                      End Sub))
+                                     End Sub
+        answerTimer.Start()
     End Sub
+
+    Private ReadOnly answers As New Queue(Of Tuple(Of DialogResult, Action(Of Form)))
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private answerTimer As System.Windows.Forms.Timer
 
     Public Function Field(target As Object, name As String) As Object
         Dim t = target.GetType()
