@@ -21,7 +21,7 @@ Module Main
     End Sub
 
     Public Sub Quit(form As FormMain)
-        Answer(DialogResult.No)
+        If CInt(Field(form, "bDirty")) <> 0 Then Answer(DialogResult.No)
         form.Close()
         form.Dispose()
     End Sub

@@ -17,6 +17,85 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheWindowOpensWithTheDemoStateAndDashesThenFollowsTheVideo()
+        Run(Sub()
+                Dim form = Start()
+                Assert.Contains("DEMO", form.Text)
+                Assert.Equal("––:––:––;––", form.tmCurrent.Text)
+                Assert.Equal("––:––:––;––", form.tmTotal.Text)
+                Drop(form, MakeFile("clip.mpg", Video(3)))
+                form.MayProcessHotKeyDown(-1, Keys.End, False, False, False)
+                Assert.True(WaitFor(Function() form.tmCurrent.Text = "00:00:03;00"), form.tmCurrent.Text)
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesOkWritesTheSettingsBackAndCancelWritesNothing()
+        Run(Sub()
+                Dim form = Start()
+                Dim file = MakeFile("clip.mpg", Video(1))
+                Drop(form, file)
+                Answer(DialogResult.OK, Sub(f)
+                                            Dim options = DirectCast(f, DialogOption)
+                                            options.chkOverlapSeg.Checked = True
+                                            options.chkShowFullPath.Checked = True
+                                            options.chkShowCC.Checked = True
+                                            Click(options.btnOk)
+                                        End Sub)
+                form.PreferencesToolStripMenuItem.PerformClick()
+                Assert.Equal("true", overlapSeg)
+                Assert.Equal(1, alwaysShowCC)
+                Assert.Equal("True", form.AxVRDEditOCX1.GetOption("AllowOverlappingCuts"))
+                Assert.Equal("JALTELIN SEGMENTR PRO - " & file, form.Text)
+
+                Answer(DialogResult.Cancel, Sub(f) DirectCast(f, DialogOption).chkShowFullPath.Checked = False)
+                form.PreferencesToolStripMenuItem.PerformClick()
+                Assert.Equal(1, showfullPathInTitle)
+                showfullPathInTitle = 0 : alwaysShowCC = 0 : overlapSeg = "false"
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BuyRefusesEmptyFieldsAndAMalformedEmail()
+        Run(Sub()
+                Dim form = Start()
+                Dim buy As frmBuy = Nothing
+                Answer(DialogResult.Cancel, Sub(f)
+                                                buy = DirectCast(f, frmBuy)
+                                                buy.txtName.Text = "Ann"
+                                                Click(buy.btnOK)
+                                                buy.txtCompany.Text = "Acme"
+                                                buy.txtEmail.Text = "ann@acme"
+                                                Click(buy.btnOK)
+                                            End Sub)
+                Answer(DialogResult.OK)
+                Answer(DialogResult.OK)
+                form.BuySegmentRNowToolStripMenuItem.PerformClick()
+                Assert.Contains(Shown, Function(text) text.StartsWith("Please enter a User Name, Company, and Email Address."))
+                Assert.Contains(Shown, Function(text) text.StartsWith("Please enter a valid Email Addresses"))
+                Assert.Equal(2, buy.iResult)
+                Assert.Equal("ann@acme", buy.sEmail)
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheWindowSizeIsKeptFromQuitToTheNextStart()
+        Run(Sub()
+                Dim form = Start()
+                Dim folder = appFolder.TrimEnd("\"c)
+                form.Size = New Size(1000, 700)
+                form.CloseToolStripMenuItem.PerformClick()
+                form.Dispose()
+                form = Start(folder)
+                Assert.Equal(New Size(1000, 700), form.Size)
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OpeningAVideoShowsItsTotalDurationAndOtherFormatsAreRefused()
         Run(Sub()
                 Dim form = Start()
