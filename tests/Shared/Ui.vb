@@ -110,6 +110,12 @@ Public Module Ui
         End Try
     End Function
 
+    ''' <summary>Types the path into a file dialog and presses its Open or Save button.</summary>
+    Public Sub ChooseFile(dialog As FileDialog, file As String)
+        DirectCast(Field(dialog, "fileNameComboBox"), ComboBox).Text = file
+        DirectCast(Field(dialog, "openSaveButton"), Button).PerformClick()
+    End Sub
+
     ''' <summary>Clicks a control as the mouse does: Click, then MouseClick.</summary>
     Public Sub Click(control As Control, Optional button As MouseButtons = MouseButtons.Left)
         CallMethod(control, "OnClick", EventArgs.Empty)
