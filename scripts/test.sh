@@ -20,12 +20,14 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:97
   sleep 2
 fi
-runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+# The runner goes beside the tests, so the programs' startup folder is their output folder.
+cp -n "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* tests/bin/
+cd tests/bin
 # A home of their own keeps the tests' stored settings and data apart from the user's.
 export HOME=$(mktemp -d)
 passed=0 failed=0
-for dll in tests/bin/*.Tests.dll; do
-  out=$(timeout 1200 mono "$runner" "$dll" -parallel none -noshadow 2>&1)
+for dll in *.Tests.dll; do
+  out=$(timeout 1200 mono xunit.console.exe "$dll" -parallel none -noshadow 2>&1)
   echo "$out"
   totals=$(echo "$out" | grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' | tail -1)
   if [ -z "$totals" ]; then failed=$((failed + 1)); continue; fi

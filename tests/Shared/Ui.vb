@@ -110,8 +110,9 @@ Public Module Ui
         End Try
     End Function
 
-    ''' <summary>Types the path into a file dialog and presses its Open or Save button.</summary>
-    Public Sub ChooseFile(dialog As FileDialog, file As String)
+    ''' <summary>Types the path into the file dialog shown in the window and presses its Open or Save button.</summary>
+    Public Sub ChooseFile(window As Form, file As String)
+        Dim dialog = Field(window, "owner")
         DirectCast(Field(dialog, "fileNameComboBox"), ComboBox).Text = file
         DirectCast(Field(dialog, "openSaveButton"), Button).PerformClick()
     End Sub
