@@ -58,6 +58,22 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub HelpShowsTheAboutBoxAndTheLicenceStaysRefused()
+        Run(Sub()
+                Dim form = Start()
+                Dim about As String = Nothing
+                Answer(DialogResult.OK, Sub(f) about = DirectCast(f, AboutBoxSegmentR).LabelProductName.Text & " " & DirectCast(f, AboutBoxSegmentR).LabelVersion.Text)
+                form.AboutSegmentRToolStripMenuItem.PerformClick()
+                Assert.Equal("SegmentR PRO Version " & GetType(FormMain).Assembly.GetName().Version.ToString(), about)
+                Answer(DialogResult.OK)
+                form.ActivationToolStripMenuItem.PerformClick()
+                Assert.StartsWith("Activation failed", Shown.Last())
+                Assert.Equal(0, form.licenseMode)
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BuyRefusesEmptyFieldsAndAMalformedEmail()
         Run(Sub()
                 Dim form = Start()
