@@ -636,7 +636,7 @@ TryCATCH:
     Private Sub btnBacktoSgmR_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenSgmR.Click
         segRLocation = Application.StartupPath
         If File.Exists(segRLocation & "\SegmentR PRO.exe") Then
-            System.Diagnostics.Process.Start(segRLocation & "\SegmentR PRO.exe")
+            System.Diagnostics.Process.Start(Path.Combine(segRLocation, "SegmentR PRO.exe"))
         Else
             MessageBox.Show("Can not find SegmentR PRO.exe file in location: " & segRLocation)
         End If

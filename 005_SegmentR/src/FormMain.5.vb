@@ -101,7 +101,7 @@ Partial Public Class FormMain
 
         ' StartupPath has no trailing separator, so one is added here.
         If File.Exists(exeLocation & "\FileRX.exe") Then
-            System.Diagnostics.Process.Start(exeLocation & "\FileRX.exe")
+            System.Diagnostics.Process.Start(Path.Combine(exeLocation, "FileRX.exe"))
         Else
             MessageBox.Show("Can not find FileRX.exe file in location: " & exeLocation)
         End If
