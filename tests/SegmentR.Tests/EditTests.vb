@@ -274,6 +274,19 @@ Public Class EditTests
     End Sub
 
     <Fact>
+    Public Sub MuteSilencesAndTheVolumeSliderSetsTheLevelAndUnmutes()
+        Run(Sub()
+                Dim form = Opened()
+                Click(form.rolMute)
+                Assert.Equal(1, form.rolMute.Value)
+                form.SliderVum.RwScrollValue = 50
+                Assert.Equal(0, form.rolMute.Value)
+                Assert.Equal(50, CInt(Field(form, "currentVum")))
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ViewMenusFollowTheControlAndMetersMoveWhilePlaying()
         Run(Sub()
                 Dim form = Start()
