@@ -3,7 +3,7 @@
 # As root it first installs the Debian packages that are missing.
 set -u
 cd "$(dirname "$0")/.."
-packages="mono-devel libmono-system-windows-forms4.0-cil libgdiplus xvfb xauth"
+packages="mono-devel libmono-system-windows-forms4.0-cil libgdiplus xvfb xauth xdotool"
 if [ "$(id -u)" = 0 ]; then
   missing=$(for p in $packages; do dpkg -s "$p" >/dev/null 2>&1 || echo "$p"; done)
   if [ -n "$missing" ]; then

@@ -24,9 +24,12 @@ Public Class ExampleForm
         Controls.AddRange(New Control() {Rollover, SliderHM, SliderHS, SliderVL, SliderVM, Vum, Banner, Clock, IconList})
         Clock.RwTime = Date.Now.ToString("HH:mm:ss")
 
-        Dim columns As New ArrayList From {New ArrayList From {"Name", 0, 250, StringAlignment.Near}, New ArrayList From {"Location", 0, 140, StringAlignment.Near}}
+        ' The art folders hold no art here, so the meter and the list draw their own fills.
+        Vum.RwPath = Application.StartupPath & "\Resource\Vum"
+        IconList.RwPath = Application.StartupPath & "\Resource\IconList"
+        Dim columns As New ArrayList From {New ArrayList From {0, "Name", 250, StringAlignment.Near}, New ArrayList From {1, "Location", 140, StringAlignment.Near}}
         Dim items As New ArrayList
-        For Each title As String In {"Opening", "Interview", "Closing"}
+        For Each title As String In {"Opening", "Interview", "Closing", "Credits", "Trailer", "Promo", "Bumper", "Outro", "Teaser", "Recap"}
             Dim item As New ArrayList
             For index As Integer = 0 To 39
                 item.Add(If(index < 7, CObj(0), ""))
@@ -34,6 +37,11 @@ Public Class ExampleForm
             item(3) = 1
             item(7) = title & ".mpg"
             item(8) = "Library"
+            For Each listIndex As Integer In {17, 19, 31, 32, 36}
+                item(listIndex) = New ArrayList
+            Next
+            item(18) = -1
+            item(20) = -1
             items.Add(item)
         Next
         IconList.Preload(columns, items)

@@ -294,11 +294,17 @@ Module modCtlDefs
     End Enum
 
     '...class level declaration .... 
-    Declare Function GetTickCount Lib "kernel32" () As Integer
-    Declare Function GetKeyState Lib "user32" _
-        (ByVal nVirtKey As Integer) As Short
-    Declare Function GetAsyncKeyState Lib "user32" _
-        (ByVal vKey As Integer) As Short
+    Function GetTickCount() As Integer
+        Return Environment.TickCount
+    End Function
+    Function GetKeyState(ByVal nVirtKey As Integer) As Short
+        Dim keys As Keys = Control.ModifierKeys
+        If (nVirtKey = VK_SHIFT AndAlso (keys And Keys.Shift) <> 0) OrElse (nVirtKey = VK_CONTROL AndAlso (keys And Keys.Control) <> 0) Then Return &HFF80S
+        Return 0
+    End Function
+    Function GetAsyncKeyState(ByVal vKey As Integer) As Short
+        Return GetKeyState(vKey)
+    End Function
     ''' <summary>
     ''' Pass the first element of a 256-byte array ByRef; the call fills all 256 virtual-key states
     ''' starting from that address.
@@ -307,7 +313,9 @@ Module modCtlDefs
         (ByRef pbKeyState As Byte) As Integer
     Declare Function SetKeyboardState Lib "user32" _
         (ByRef lppbKeyState As Byte) As Integer
-    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
+    Sub Sleep(ByVal dwMilliseconds As Integer)
+        Threading.Thread.Sleep(dwMilliseconds)
+    End Sub
     Public Const VK_LBUTTON As Short = 1
     Public Const VK_RBUTTON As Short = 2
     Public Const VK_CANCEL As Short = 3

@@ -34,17 +34,19 @@ Public Class ControlTests
     End Sub
 
     <Fact>
-    Public Sub TheRolloverFollowsTheMouseAndKeepsItsStateFlags()
+    Public Sub TheRolloverFollowsThePointerAndKeepsItsStateFlags()
         Run(Sub()
                 Dim form = Shown()
                 Dim button = form.Rollover
                 Dim clicks = 0
                 AddHandler button.Click, Sub() clicks += 1
-                Mouse(button, "OnMouseDown", 5, 5)
+                Pointer(button, 20, 20)
+                Assert.Equal(1, button.Over)
+                Pump(1300)
+                Pointer(button, 30, 25, "mousedown 1")
                 Assert.Equal(1, button.Down)
-                Mouse(button, "OnMouseUp", 5, 5)
+                Pointer(button, 30, 25, "mouseup 1")
                 Assert.Equal(0, button.Down)
-                Click(button)
                 Assert.Equal(1, clicks)
 
                 button.Value = 1
@@ -57,11 +59,19 @@ Public Class ControlTests
     End Sub
 
     <Fact>
-    Public Sub TheIconListSelectsItemsInTurn()
+    Public Sub TheIconListSelectsAClickedRowTogglesItWithCtrlAndScrolls()
         Run(Sub()
                 Dim form = Shown()
                 Dim list = form.IconList
-                Assert.Equal(3, list.RwItemCount)
+                Assert.Equal(10, list.RwItemCount)
+                Assert.True(list.RwScrollEnabled)
+                Dim rowY = list.RwHeaderY + list.GetTextSizeY() * 3 \ 2
+                Pointer(list, 60, rowY, "click 1")
+                Assert.Equal("Interview.mpg", list.RwSelectedItems(0)(7))
+                Pointer(list, 60, rowY, "keydown ctrl sleep 0.2 click 1 keyup ctrl")
+                Assert.Equal(0, list.RwSelectedItems.Count)
+                Pointer(list, list.Width - 5, list.Height - 5, "click 1 click 1")
+                Assert.True(list.RwScrollValue > 0)
                 list.SelectDown()
                 list.SelectDown()
                 Assert.Equal(1, list.RwSelectedItems.Count)

@@ -123,6 +123,17 @@ Public Module Ui
         CallMethod(control, "OnMouseClick", New MouseEventArgs(button, 1, 1, 1, 0))
     End Sub
 
+    ''' <summary>
+    ''' Moves the X pointer onto the control's point as a user does (xdotool), runs the further
+    ''' xdotool steps such as "click 1", and lets the events arrive.
+    ''' </summary>
+    Public Sub Pointer(control As Control, x As Integer, y As Integer, Optional steps As String = "")
+        Dim p = control.PointToScreen(New Point(x, y))
+        Dim xdotool = Process.Start("xdotool", $"mousemove {p.X - 1} {p.Y - 1} sleep 0.1 mousemove {p.X} {p.Y} sleep 0.1 {steps}")
+        WaitFor(Function() xdotool.HasExited)
+        Pump(300)
+    End Sub
+
     ''' <summary>A file of the given bytes in a new temporary folder.</summary>
     Public Function MakeFile(name As String, data As Byte()) As String
         Dim folder = Path.Combine(Path.GetTempPath(), "srt" & Guid.NewGuid().ToString("N"))
