@@ -376,7 +376,11 @@ namespace AxVRDEditOCXLib
 
         public ulong NavigationSetStartPos(ulong dsPosition)
         {
-            return startPos = At(dsPosition);
+            // In past the out point moves the out point to the end: in <= out always holds.
+            startPos = At(dsPosition);
+            if (startPos > endPos)
+                endPos = length;
+            return startPos;
         }
 
         public ulong NavigationGetEndPos()
@@ -386,7 +390,11 @@ namespace AxVRDEditOCXLib
 
         public ulong NavigationSetEndPos(ulong dsPosition)
         {
-            return endPos = At(dsPosition);
+            // Out before the in point moves the in point to 0.
+            endPos = At(dsPosition);
+            if (endPos < startPos)
+                startPos = 0;
+            return endPos;
         }
 
         public ulong NavigationStepForward(uint nFrames, bool bIFrames)

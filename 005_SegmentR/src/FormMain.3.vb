@@ -375,7 +375,7 @@ Partial Public Class FormMain
 
             rolSeg(i).RwFontTitleLarge = New Font("Droid Sans Mono", 9, FontStyle.Regular)
             rolSeg(i).RwTextAlignment = StringAlignment.Far
-            rolSeg(i).Title = ("Seg " & (i + 1).ToString("00") & "                    " & vbNullChar & vbCrLf & "IN       " & positionToTime(cutStart) & "          " & vbNullChar & vbCrLf & "OUT   " & positionToTime(cutEnd) & "          " & vbNullChar & vbCrLf & "DUR   " & positionToTime(cutEnd - cutStart) & "          " & vbNullChar)
+            rolSeg(i).Title = ("Seg " & (i + 1).ToString("00") & "                    " & vbCrLf & "IN       " & positionToTime(cutStart) & "          " & vbCrLf & "OUT   " & positionToTime(cutEnd) & "          " & vbCrLf & "DUR   " & positionToTime(cutEnd - cutStart) & "          ")
 
             If selectedSegIndex = i Then
                 rolSeg(i).Value = 1

@@ -482,6 +482,7 @@ Partial Public Class FormMain
             AxVRDEditOCX1.CutListAddCut(intSegStart(cutIndex), intSegEnd(cutIndex), 0, 0, True)
         Next
         AxVRDEditOCX1.RWWriteMetadata()
+        updateCtl()
 
         aboutBox.DialogResult = Windows.Forms.DialogResult.OK
         bDirty = 0

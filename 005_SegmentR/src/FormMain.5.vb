@@ -296,6 +296,9 @@ Partial Public Class FormMain
 
         'Save project
         strFile1 = Application.StartupPath & "\Savedfile"
+        ' With nothing pending, the output's completion only closes the dialog (TimerSaveSeg_Tick).
+        proNum = 0
+        numOfSeg = 0
         AxVRDEditOCX1.FileSaveAs(strFile1, strAutoSegment)
 
         'Get Log Path

@@ -178,6 +178,8 @@ Partial Public Class FormMain
         Me.Height = formHeight
 
         ResourcePath = appFolder & "Resource"
+        VumControlL.RwPath = appFolder & "Resource\AudioMeter"
+        VumControlR.RwPath = appFolder & "Resource\AudioMeter"
         GetTSSettings()
         FilterTS = TimeSpan.FromMinutes(DEMO_PERIOD_MINUTES)
 

@@ -118,6 +118,7 @@ Public Class EditTests
                 Assert.True(rows(1).Visible)
                 Assert.Contains("IN       00:00:05;00", rows(1).Title)
                 Assert.Contains("DUR   00:00:04;00", rows(1).Title)
+                Assert.DoesNotContain(vbNullChar, rows(1).Title)
                 Assert.Equal("00:00:06;00", form.meterSegDur.Text)
 
                 Click(rows(0))
@@ -169,6 +170,27 @@ Public Class EditTests
                 form.AxVRDEditOCX1.NavigationSetPosition(6 * Second)
                 Key(form, Keys.I)
                 Assert.Equal(6 * Second, form.AxVRDEditOCX1.NavigationGetStartPos())
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MarkingInPastTheOutPointKeepsASpanThatDoesNotRunBackwards()
+        Run(Sub()
+                Dim form = Opened()
+                form.AxVRDEditOCX1.NavigationSetPosition(2 * Second)
+                Key(form, Keys.O)
+                form.AxVRDEditOCX1.NavigationSetPosition(3 * Second)
+                Key(form, Keys.I)
+                Pump(500)
+                Assert.Equal("00:00:03;00", form.tmIn.Text)
+                Assert.Equal("00:00:10;00", form.tmOut.Text)
+                Assert.Equal("00:00:07;00", form.tmDuration.Text)
+                form.AxVRDEditOCX1.NavigationSetPosition(1 * Second)
+                Key(form, Keys.O)
+                Pump(500)
+                Assert.Equal("00:00:00;00", form.tmIn.Text)
+                Assert.Equal("00:00:01;00", form.tmDuration.Text)
                 Quit(form)
             End Sub)
     End Sub
