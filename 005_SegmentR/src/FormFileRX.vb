@@ -119,6 +119,8 @@ Public Class FormFileRX
 
 
     Private Sub btnBacktoSgmR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBacktoSgmR.Click
+        ' Started as "filerx", no main window exists yet.
+        If frmMain Is Nothing Then frmMain = New FormMain
         frmMain.Visible = True
         fileRXmode = 0
         Me.Visible = False

@@ -343,7 +343,7 @@ Partial Public Class FormMain
     Private Sub ShowUserGuideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowUserGuideToolStripMenuItem.Click
         Dim guidePath As String = appFolder & "Resource\SegmentR PRO with FileRx User Guide.pdf"
         If File.Exists(guidePath) Then
-            System.Diagnostics.Process.Start(guidePath)
+            OpenDocument(guidePath)
         End If
     End Sub
 

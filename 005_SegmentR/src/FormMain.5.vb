@@ -131,7 +131,7 @@ Partial Public Class FormMain
         ' silently ignored.
         Dim kSchortCut As String = appFolder & "Resource\SegmentR PRO Keyboard Shortcuts.pdf"
         If File.Exists(kSchortCut) Then
-            System.Diagnostics.Process.Start(kSchortCut)
+            OpenDocument(kSchortCut)
         End If
 
     End Sub

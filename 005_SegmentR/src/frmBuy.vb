@@ -79,8 +79,8 @@ Friend Class frmBuy
       txtCompany.Text = ""
       txtEmail.Text = ""
       iResult = 1
-      ' Hide keeps the form and its public fields readable by the caller.
-      Me.Hide()
+      ' Ending the dialog hides the form and keeps its public fields readable by the caller.
+      Me.DialogResult = DialogResult.OK
     End If
     Return
   End Sub
@@ -93,12 +93,12 @@ Friend Class frmBuy
                                      "&f3=" & Uri.EscapeDataString(sEmail) & "&f4=" & Uri.EscapeDataString(sCoupon) &
                                      "&f5=" & "SegmentR PRO"
     ' Passing a URL to Process.Start opens it in the default browser.
-    System.Diagnostics.Process.Start(paramstr)
+    OpenDocument(paramstr)
   End Sub
 
   Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
     iResult = 2
-    Me.Hide()
+    Me.DialogResult = DialogResult.Cancel
   End Sub
 
     Private Sub chkBoxCoupon_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkBoxCoupon.CheckedChanged

@@ -2,6 +2,17 @@ Module modFunction
 
     Public fileRXmode As Integer = 0
     ''' <summary>
+    ''' Opens a document or URL with the desktop's opener: on Linux xdg-open (the path with "/"
+    ''' for "\"), elsewhere Process.Start.
+    ''' </summary>
+    Sub OpenDocument(ByVal target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & target.Replace("\", "/") & """")
+        Else
+            System.Diagnostics.Process.Start(target)
+        End If
+    End Sub
+    ''' <summary>
     ''' Builds the encoder profile from the module-wide option indexes. Transcode mode gets 720x480
     ''' with Box aspect correction and a max bitrate equal to the encode bitrate. Smart mode gets
     ''' 1920x1080, no correction and max bitrate 0.

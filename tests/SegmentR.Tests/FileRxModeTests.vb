@@ -26,4 +26,20 @@ Public Class FileRxModeTests
                 Quit(form)
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub StartedAsFileRxChangeToSegmentRShowsTheMainWindow()
+        Run(Sub()
+                frmMain = Nothing
+                Dim rx As New FormFileRX
+                rx.Show()
+                Click(rx.btnBacktoSgmR)
+                Pump(300)
+                Assert.NotNull(frmMain)
+                Assert.True(frmMain.Visible)
+                Assert.False(rx.Visible)
+                rx.Dispose()
+                Quit(frmMain)
+            End Sub)
+    End Sub
 End Class

@@ -98,6 +98,44 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub UserGuideGoesToTheDesktopOpener()
+        Run(Sub()
+                Dim form = Start()
+                Dim guide = appFolder & "Resource\SegmentR PRO with FileRx User Guide.pdf"
+                IO.File.WriteAllText(guide.Replace("\", "/"), "%PDF-1.4")
+                Dim opener = MakeFile("xdg-open", System.Text.Encoding.ASCII.GetBytes("#!/bin/sh" & vbLf & "echo ""$1"" > ""$0.arg""" & vbLf))
+                Process.Start("chmod", "+x " & opener).WaitForExit()
+                Dim path = Environment.GetEnvironmentVariable("PATH")
+                Environment.SetEnvironmentVariable("PATH", IO.Path.GetDirectoryName(opener) & ":" & path)
+                Try
+                    form.ShowUserGuideToolStripMenuItem.PerformClick()
+                    Assert.True(WaitFor(Function() IO.File.Exists(opener & ".arg")))
+                    Pump(200)
+                    Assert.Equal(guide.Replace("\", "/"), IO.File.ReadAllText(opener & ".arg").Trim())
+                Finally
+                    Environment.SetEnvironmentVariable("PATH", path)
+                End Try
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BuyCancelEndsTheDialogWithResultTwo()
+        Run(Sub()
+                Dim form = Start()
+                Dim ended As DialogResult = DialogResult.None
+                Answer(DialogResult.Cancel, Sub(f)
+                                                Click(DirectCast(f, frmBuy).btnCancel)
+                                                ended = f.DialogResult
+                                            End Sub)
+                Assert.Equal(2, form.DoHelpBuy())
+                Assert.Equal(DialogResult.Cancel, ended)
+                Assert.True(form.Enabled)
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TheWindowSizeIsKeptFromQuitToTheNextStart()
         Run(Sub()
                 Dim form = Start()
