@@ -94,6 +94,7 @@ Partial Class FormFileRX
         'NotifyIcon1
         '
         Me.NotifyIcon1.Icon = CType(resources.GetObject("NotifyIcon1.Icon"), System.Drawing.Icon)
+        Me.NotifyIcon1.ContextMenuStrip = Me.ContextMenuStripNotify
         Me.NotifyIcon1.Text = "FileRX"
         Me.NotifyIcon1.Visible = True
         '

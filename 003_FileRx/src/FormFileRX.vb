@@ -58,7 +58,9 @@ Public Class FormFileRX
 
     Private Sub enableFolderWatching()
         Me.folderWatcher = New FileSystemWatcher()
-        Me.folderWatcher.Path = modLoadSave.watchFolder
+        ' The watcher needs the path in this file system's own form; its events come on the form's thread.
+        Me.folderWatcher.Path = Path.GetFullPath(modLoadSave.watchFolder)
+        Me.folderWatcher.SynchronizingObject = Me
         Dim strArray As String()
         strArray = Directory.GetFiles(modLoadSave.watchFolder, "*", SearchOption.TopDirectoryOnly)
         Dim dirArray As String()
@@ -325,6 +327,7 @@ Public Class FormFileRX
 
             'If folder is detected correctly, Look for DVD main video files
             dirArray = Directory.GetFiles(oriFolderName & "\VIDEO_TS", "VTS_01_*")
+            Array.Sort(dirArray)
 
             If dirArray.Count > 0 Then
                 Dim mediaCount As Integer = 0
@@ -517,6 +520,7 @@ Public Class FormFileRX
 
         Dim tarDVDFileNameOnly As String = Me.DVDFileName
         dirArray = Directory.GetFiles(dvdFolder & "\VIDEO_TS", "VTS_" & Me.DVDFileIndex.ToString("00") & "_*")
+        Array.Sort(dirArray)
 
         ' The joiner list is emptied so the previous title set's projects are not joined into this
         ' output.

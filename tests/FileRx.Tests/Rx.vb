@@ -28,6 +28,22 @@ Module Rx
         Return form
     End Function
 
+    ''' <summary>Starts as a new user does: the first-time setup (DialogNewUser) makes the folders in root.</summary>
+    Public Function StartNew(Optional prepare As Action = Nothing) As FormFileRX
+        Return Start(Sub()
+                         watchFolder = ""
+                         Answer(DialogResult.OK, Sub(f)
+                                                     Dim dialog = DirectCast(f, DialogNewUser)
+                                                     dialog.FolderBrowserSelection.SelectedPath = root
+                                                     Click(dialog.btnSelectFolder)
+                                                 End Sub)
+                         Answer(DialogResult.OK)
+                         Answer(DialogResult.OK)
+                         Answer(DialogResult.Cancel)
+                         If prepare IsNot Nothing Then prepare()
+                     End Sub)
+    End Function
+
     Public Function Folder(name As String) As String
         Return Path.Combine(root, name)
     End Function

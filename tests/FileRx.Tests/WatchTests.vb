@@ -16,6 +16,27 @@ Public Class WatchTests
     End Sub
 
     <Fact>
+    Public Sub FilesCopiedIntoWatchWhileRunningAreProcessedAndEachLeavesItsLogLines()
+        Run(Sub()
+                Dim form = StartNew()
+                Pump(1000)
+                Dim names = {"a.mpg", "b.mpg", "c.mpg"}
+                For Each name In names
+                    IO.File.Copy(MakeFile(name, Video(0.2)), Path.Combine(Folder("Watch"), name))
+                Next
+                Assert.True(WaitFor(Function() names.All(Function(name) IO.File.Exists(Path.Combine(Folder("Archive"), name))), 30000), form.txtboxLogs.Text)
+                Dim log = IO.File.ReadAllText(Path.Combine(Folder("Log"), "log_" & Date.Today.ToString("yyyy-MM-dd") & ".txt"))
+                For Each name In names
+                    Assert.Equal(200000L, New FileInfo(Path.Combine(Folder("Output"), name)).Length)
+                    For Each line In {"File: {0} add to the processing queue.", "Processing file: {0}", "Finished process file: {0}", "Move original file: {0}"}
+                        Assert.Contains(String.Format(line, Path.Combine(Path.GetFullPath(watchFolder), name)), log)
+                    Next
+                Next
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AFileTheControlCannotOpenEndsInError()
         Run(Sub()
                 Dim form = Start(Sub() IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "broken.mpg"), New Byte() {}))
@@ -28,16 +49,18 @@ Public Class WatchTests
     <Fact>
     Public Sub ADvdFolderGivesOneOutputATitleSet()
         Run(Sub()
-                Dim form = Start(Sub()
-                                     Dim ts = Path.Combine(Folder("Watch"), "Movie", "VIDEO_TS")
-                                     Directory.CreateDirectory(ts)
-                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_0.VOB"), Video(0.1))
-                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_1.VOB"), Video(0.2))
-                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_2.VOB"), Video(0.3))
-                                     IO.File.WriteAllBytes(Path.Combine(ts, "VTS_02_1.VOB"), Video(0.4))
-                                 End Sub)
+                Dim form = StartNew(Sub()
+                                        Dim ts = Path.Combine(Folder("Watch"), "Movie", "VIDEO_TS")
+                                        Directory.CreateDirectory(ts)
+                                        IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_0.VOB"), Video(0.1))
+                                        IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_1.VOB"), Video(0.2, 1))
+                                        IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_2.VOB"), Video(0.3, 2))
+                                        IO.File.WriteAllBytes(Path.Combine(ts, "VTS_02_1.VOB"), Video(0.4))
+                                    End Sub)
                 Assert.True(WaitFor(Function() Directory.Exists(Path.Combine(Folder("Archive"), "Movie")), 30000))
-                Assert.Equal(500000L, New FileInfo(Path.Combine(Folder("Output"), "Movie_01.mpg")).Length)
+                Dim joined = IO.File.ReadAllBytes(Path.Combine(Folder("Output"), "Movie_01.mpg"))
+                Assert.Equal(500000, joined.Length)
+                Assert.Equal(Video(0.2, 1).Concat(Video(0.3, 2)), joined)
                 Assert.Equal(400000L, New FileInfo(Path.Combine(Folder("Output"), "Movie_02.mpg")).Length)
                 Assert.Equal(2, Directory.GetFiles(Folder("Output")).Length)
                 Quit(form)
