@@ -6,6 +6,8 @@ Public Class DialogGotoTimeCode
     Public mForm As FormMain
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' Only the forms timeToPosition reads (HH:MM:SS, HH:MM:SS:FF); anything else stays for a correction.
+        If Not System.Text.RegularExpressions.Regex.IsMatch(txtTimeCode.Text, "^\d\d:\d\d:\d\d(:\d\d)?$") Then Return
         mForm.timeCode = txtTimeCode.Text
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()

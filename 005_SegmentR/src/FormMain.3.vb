@@ -592,6 +592,7 @@ Partial Public Class FormMain
 
         ' While a timecode field has focus, the displays show dashes and the rest of the tick is
         ' skipped. This leaves the field's text alone while it is being edited.
+        If PanelTextFocus And AxVRDEditOCX1.NavigationIsVideoLoaded Then Exit Sub
         If PanelTextFocus Or (Not AxVRDEditOCX1.NavigationIsVideoLoaded) Then
             tmCurrent.Text = "––:––:––;––"
             tmDuration.Text = "––:––:––;––"

@@ -1188,7 +1188,6 @@ Partial Class FormMain
         '
         Me.PanelBlack.BackColor = System.Drawing.Color.Black
         Me.PanelBlack.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.PanelBlack.Controls.Add(Me.AxVRDEditOCX1)
         Me.PanelBlack.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.PanelBlack.ForeColor = System.Drawing.Color.DarkGreen
         Me.PanelBlack.Location = New System.Drawing.Point(89, 46)
@@ -1837,6 +1836,7 @@ Partial Class FormMain
         Me.Controls.Add(Me.rolExportSeg)
         Me.Controls.Add(Me.rolSaveFile)
         Me.Controls.Add(Me.rolOpenFile)
+        Me.Controls.Add(Me.AxVRDEditOCX1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.KeyPreview = True
         Me.MainMenuStrip = Me.MenuStrip1

@@ -291,6 +291,26 @@ Public Class EditTests
                                         End Sub)
                 Key(form, Keys.OemMinus)
                 Assert.Equal(20 * Second + 1UL, ocx.NavigationGetPosition())
+                Answer(DialogResult.Cancel, Sub(f)
+                                                DirectCast(f, DialogGotoTimeCode).txtTimeCode.Text = "ab:cd:ef"
+                                                Click(DirectCast(f, DialogGotoTimeCode).OK_Button)
+                                            End Sub)
+                Key(form, Keys.T, ctrl:=True)
+                Assert.NotEqual("ab:cd:ef", form.timeCode)
+                Assert.Equal(20 * Second + 1UL, ocx.NavigationGetPosition())
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ATimecodeTypedKeyByKeyOutlastsTheMeterTicksAndEnterHandsTheFocusToThePlayer()
+        Run(Sub()
+                Dim form = Opened(120)
+                Assert.True(form.AxVRDEditOCX1.Visible)
+                Pointer(form.tmIn, 10, 5, "click 1 sleep 0.3 type --delay 300 00001000")
+                Pointer(form.tmIn, 10, 5, "key Return")
+                Assert.Equal(10 * Second + 100000UL, form.AxVRDEditOCX1.NavigationGetStartPos())
+                Assert.True(form.AxVRDEditOCX1.Focused)
                 Quit(form)
             End Sub)
     End Sub

@@ -128,6 +128,7 @@ Public Module Ui
     ''' xdotool steps such as "click 1", and lets the events arrive.
     ''' </summary>
     Public Sub Pointer(control As Control, x As Integer, y As Integer, Optional steps As String = "")
+        control.FindForm().Location = Point.Empty ' new windows cascade down the screen
         Dim p = control.PointToScreen(New Point(x, y))
         Dim xdotool = Process.Start("xdotool", $"mousemove {p.X - 1} {p.Y - 1} sleep 0.1 mousemove {p.X} {p.Y} sleep 0.1 {steps}")
         WaitFor(Function() xdotool.HasExited)
