@@ -92,7 +92,7 @@ Friend Class frmBuy
     Dim paramstr As String = url & "?f1=" & Uri.EscapeDataString(sName) & "&f2=" & Uri.EscapeDataString(sCompany) &
                                      "&f3=" & Uri.EscapeDataString(sEmail) & "&f4=" & Uri.EscapeDataString(sCoupon) &
                                      "&f5=" & "SegmentR PRO"
-    ' Passing a URL to Process.Start opens it in the default browser.
+    ' OpenDocument hands the URL to the default browser.
     OpenDocument(paramstr)
   End Sub
 
