@@ -32,7 +32,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub SaveAsReopensTheNewFileWithItsSegmentsInItsMetadata()
+    Public Sub SaveAsReopensTheNewFileWithItsSegmentsAndALaterAutoSegmentLeavesThemAlone()
         Run(Sub()
                 Dim form = WithSegments(3, 1, 2)
                 Dim target = Path.Combine(Path.GetDirectoryName(form.AxVRDEditOCX1.FileGetOpenFilePath()), "copy.mpg")
@@ -47,17 +47,8 @@ Public Class OutputTests
                 Drop(form, target)
                 Assert.Equal(1 * Second, form.AxVRDEditOCX1.CutListGetCutStart(0))
                 Assert.Equal(2 * Second, form.AxVRDEditOCX1.CutListGetCutEnd(0))
-                Quit(form)
-            End Sub)
-    End Sub
 
-    <Fact>
-    Public Sub AutoSegmentAfterASaveAsKeepsTheOpenVideoAndTheSavedMetadata()
-        Run(Sub()
-                Dim form = WithSegments(3, 1, 2)
-                Dim target = Path.Combine(Path.GetDirectoryName(form.AxVRDEditOCX1.FileGetOpenFilePath()), "copy.mpg")
-                Answer(DialogResult.OK, Sub(f) ChooseFile(f, target))
-                form.SaveVideoWMetadataAsToolStripMenuItem.PerformClick()
+                ' A later auto segment keeps the open video and the saved file's metadata.
                 Dim saved = IO.File.ReadAllText(target & ".cuts.xml")
                 Dim other = MakeFile("other.mpg", Video(2))
                 Drop(form, other)
