@@ -50,6 +50,8 @@ Public Class FormFileRX
 
         timerWatchFolder.Enabled = True
         timerSlow.Enabled = True
+        ' Lays the form out after its font scaling, which moves the controls once the size is set.
+        updateSize()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearLog.Click

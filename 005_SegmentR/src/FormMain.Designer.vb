@@ -613,7 +613,7 @@ Partial Class FormMain
         '
         'SaveFileDialogMediaFile
         '
-        Me.SaveFileDialogMediaFile.AddExtension = False
+        Me.SaveFileDialogMediaFile.AddExtension = True
         '
         'pnlControl
         '
@@ -1306,7 +1306,7 @@ Partial Class FormMain
         '
         'SaveFileDialogTxtFile
         '
-        Me.SaveFileDialogTxtFile.AddExtension = False
+        Me.SaveFileDialogTxtFile.AddExtension = True
         Me.SaveFileDialogTxtFile.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
         '
         'timerFast

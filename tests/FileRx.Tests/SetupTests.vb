@@ -33,6 +33,7 @@ Public Class SetupTests
     Public Sub OptionsKeepOnOkDropOnCancelAndRestoreDefaults()
         Run(Sub()
                 Dim form = Start()
+                Assert.True(form.ClientRectangle.Contains(form.btnOptions.Bounds), form.btnOptions.Bounds.ToString())
                 Answer(DialogResult.OK, Sub(f)
                                             DirectCast(f, DialogOptions).chkCodec.SelectedIndex = 1
                                             Click(DirectCast(f, DialogOptions).OK_Button)

@@ -18,12 +18,13 @@ Public Class OutputTests
         Run(Sub()
                 Dim form = WithSegments(4, 0, 1, 2, 4)
                 Dim folder = Path.GetDirectoryName(form.AxVRDEditOCX1.FileGetOpenFilePath())
-                Answer(DialogResult.OK, Sub(f) ChooseFile(f, Path.Combine(folder, "my.cut.mpg")))
+                ' The name the dialog proposes, in the video's folder, is taken as it is, with no extension typed.
+                form.SaveFileDialogMediaFile.InitialDirectory = folder
+                Answer(DialogResult.OK, Sub(f) DirectCast(Field(Field(f, "owner"), "openSaveButton"), Button).PerformClick())
                 Click(form.rolExportSeg)
                 Assert.Equal("MPEG-2 Program Stream (*.mpg)|*.mpg|H.264-MP4 (*.mp4)|*.mp4", form.SaveFileDialogMediaFile.Filter)
-                Assert.Equal(1000000L, New FileInfo(Path.Combine(folder, "my.cut_01.mpg")).Length)
-                Assert.Equal(2000000L, New FileInfo(Path.Combine(folder, "my.cut_02.mpg")).Length)
-                Assert.False(IO.File.Exists(Path.Combine(folder, "my.cut.mpg")))
+                Assert.Equal(1000000L, New FileInfo(Path.Combine(folder, "show_01.mpg")).Length)
+                Assert.Equal(2000000L, New FileInfo(Path.Combine(folder, "show_02.mpg")).Length)
                 Assert.Equal(2, form.AxVRDEditOCX1.CutListGetCount())
                 Assert.Equal(2 * Second, form.AxVRDEditOCX1.CutListGetCutStart(1))
                 Assert.Equal(0, CInt(Field(form, "bDirty")))
