@@ -20,12 +20,6 @@ Public Class EditTests
         Return String.Join(" ", Enumerable.Range(0, ocx.CutListGetCount()).Select(Function(i) (ocx.CutListGetCutStart(CUShort(i)) \ Second) & "-" & (ocx.CutListGetCutEnd(CUShort(i)) \ Second)))
     End Function
 
-    Private Shared Function Opened(Optional seconds As Integer = 10) As FormMain
-        Dim form = Start()
-        Drop(form, MakeFile("clip.mpg", Video(seconds)))
-        Return form
-    End Function
-
     <Fact>
     Public Sub OpenAsksToSaveChangesAndBringsBackSavedCuts()
         Run(Sub()

@@ -14,6 +14,13 @@ Module Main
         Return form
     End Function
 
+    ''' <summary>Starts FormMain with a new video of the given length open.</summary>
+    Public Function Opened(Optional seconds As Integer = 10) As FormMain
+        Dim form = Start()
+        Drop(form, MakeFile("clip.mpg", Video(seconds)))
+        Return form
+    End Function
+
     ''' <summary>Opens a file by dropping it on the window, as a user does.</summary>
     Public Sub Drop(form As FormMain, file As String)
         Dim data As New DataObject(DataFormats.FileDrop, New String() {file})

@@ -40,8 +40,7 @@ Public Class RuleTests
     <Fact>
     Public Sub MarkingInsideTheSelectedSegmentIsAllowed()
         Run(Sub()
-                Dim form = Start()
-                Drop(form, MakeFile("clip.mpg", Video(10)))
+                Dim form = Opened()
                 form.AxVRDEditOCX1.CutListAddCut(2 * Second, 6 * Second, 0, 0, True)
                 CallMethod(form, "updateSegList")
                 Click(DirectCast(Field(form, "rolSeg"), Jaltelin.RolloverControl())(0))
@@ -55,8 +54,7 @@ Public Class RuleTests
     <Fact>
     Public Sub TheSameKeyWithin50MsIsTakenOnce()
         Run(Sub()
-                Dim form = Start()
-                Drop(form, MakeFile("clip.mpg", Video(10)))
+                Dim form = Opened()
                 Dim press = Sub() CallMethod(form, "ProcessCmdKey", New Message(), Keys.Right)
                 press()
                 press()

@@ -152,8 +152,7 @@ Public Class StartTests
     <Fact>
     Public Sub OpeningAVideoShowsItsTotalDurationAndOtherFormatsAreRefused()
         Run(Sub()
-                Dim form = Start()
-                Drop(form, MakeFile("clip.mpg", Video(2)))
+                Dim form = Opened(2)
                 Assert.True(WaitFor(Function() form.tmTotal.Text = "00:00:02;00"), form.tmTotal.Text)
 
                 Answer(DialogResult.OK)
