@@ -28,8 +28,11 @@ Module Rx
         Return form
     End Function
 
-    ''' <summary>Starts as a new user does: the first-time setup (DialogNewUser) makes the folders in root.</summary>
-    Public Function StartNew(Optional prepare As Action = Nothing) As FormFileRX
+    ''' <summary>
+    ''' Starts as a new user does: the first-time setup (DialogNewUser) makes the folders in root,
+    ''' then the options dialog it opens is cancelled after its optional step.
+    ''' </summary>
+    Public Function StartNew(Optional prepare As Action = Nothing, Optional onOptions As Action(Of Form) = Nothing) As FormFileRX
         Return Start(Sub()
                          watchFolder = ""
                          Answer(DialogResult.OK, Sub(f)
@@ -39,7 +42,7 @@ Module Rx
                                                  End Sub)
                          Answer(DialogResult.OK)
                          Answer(DialogResult.OK)
-                         Answer(DialogResult.Cancel)
+                         Answer(DialogResult.Cancel, onOptions)
                          If prepare IsNot Nothing Then prepare()
                      End Sub)
     End Function

@@ -5,24 +5,16 @@ Public Class SetupTests
     <Fact>
     Public Sub FirstTimeSetupCreatesTheFiveFoldersThenOpensOptions()
         Run(Sub()
-                Dim chosen = Path.Combine(Path.GetTempPath(), "rxnew" & Guid.NewGuid().ToString("N"))
-                Directory.CreateDirectory(chosen)
                 Dim optionsShown As Boolean
-                Dim form = Start(Sub()
-                                     watchFolder = ""
-                                     Answer(DialogResult.OK, Sub(f)
-                                                                 Dim dialog = DirectCast(f, DialogNewUser)
-                                                                 dialog.FolderBrowserSelection.SelectedPath = chosen
-                                                                 Click(dialog.btnSelectFolder)
-                                                             End Sub)
-                                     Answer(DialogResult.OK)
-                                     Answer(DialogResult.OK)
-                                     Answer(DialogResult.Cancel, Sub(f) optionsShown = TypeOf f Is DialogOptions)
-                                 End Sub)
+                Dim form = StartNew(Sub()
+                                        For Each name In {"Watch", "Output", "Archive", "Error", "Log"}
+                                            Directory.Delete(Folder(name))
+                                        Next
+                                    End Sub, Sub(f) optionsShown = TypeOf f Is DialogOptions)
                 For Each name In {"Watch", "Output", "Archive", "Error", "Log"}
-                    Assert.True(Directory.Exists(Path.Combine(chosen, name)), name)
+                    Assert.True(Directory.Exists(Folder(name)), name)
                 Next
-                Assert.Equal(chosen & "\Watch", watchFolder)
+                Assert.Equal(root & "\Watch", watchFolder)
                 Assert.Contains(Shown, Function(text) text.StartsWith("Folder setup success!"))
                 Assert.True(optionsShown)
                 Quit(form)
