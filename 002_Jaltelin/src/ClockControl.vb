@@ -110,7 +110,9 @@ Public Class ClockControl
     ''----------------------------------------------------------------------------
     Protected Sub Redraw()
         ' Create and set the graphics object and the rectangle
-        Redraw(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+        Using g As Graphics = Me.CreateGraphics()
+            Redraw(g, New Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
     End Sub
 
     ''----------------------------------------------------------------------------
@@ -244,6 +246,7 @@ Public Class ClockControl
     Private Sub ReloadImages()
         Dim fileName As String
         ' Free existing images
+        If m_bmpFace IsNot Nothing Then m_bmpFace.Dispose()
         m_bmpFace = Nothing
 
 

@@ -797,7 +797,7 @@ Public Class IconListControl
             Dim iFirst As Integer = m_alRwItems.Count - 1
             ' Only items before the drop point are counted, and the count is capped at the last
             ' existing item so a drop at the end (index Count) stays in range.
-            If iFirst > iDropItem Then iFirst = iDropItem - 1
+            If iFirst >= iDropItem Then iFirst = iDropItem - 1
             For index = 0 To iFirst
                 If IsItemSelected(index) Then
                     iDropItem = iDropItem - 1
@@ -881,6 +881,7 @@ Public Class IconListControl
                 If iJustify = 2 Then
                     m_lRwScrollValue = lAdj1
                     If m_lRwScrollValue < m_lRwScrollMin Then m_lRwScrollValue = m_lRwScrollMin
+                    If m_lRwScrollValue > m_lRwScrollMax Then m_lRwScrollValue = m_lRwScrollMax
                     If m_lRwScrollValue <> lScrollValue Then
                         SetSliderThumb()
                         result = True
@@ -892,6 +893,7 @@ Public Class IconListControl
                     If iY > lTopY Then
                         m_lRwScrollValue = m_lRwScrollValue + (iY - lTopY)
                         If m_lRwScrollValue < m_lRwScrollMin Then m_lRwScrollValue = m_lRwScrollMin
+                        If m_lRwScrollValue > m_lRwScrollMax Then m_lRwScrollValue = m_lRwScrollMax
                         If m_lRwScrollValue <> lScrollValue Then
                             SetSliderThumb()
                             result = True
@@ -1285,7 +1287,9 @@ Public Class IconListControl
     ''' whole control.
     ''' </summary>
     Protected Sub Redraw()
-        Me.Redraw(Me.CreateGraphics, New Rectangle(0, 0, Me.Width, Me.Height))
+        Using g As Graphics = Me.CreateGraphics()
+            Me.Redraw(g, New Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
     End Sub
 
     Protected Sub Redraw(ByVal g As Graphics, ByVal clipRect As Rectangle)
@@ -1328,7 +1332,7 @@ Public Class IconListControl
         If m_iRwView = 1 Then
             ' In list view the rows are clipped to below the header, so rows scrolled under it
             ' cannot paint over it. The original clip is restored at the end.
-            g.Clip = New Region(New Rectangle(clipRect.X, clipRect.Y + RwHeaderY, clipRect.Width, clipRect.Height - RwHeaderY))
+            g.Clip = New Region(Rectangle.FromLTRB(clipRect.X, Math.Max(clipRect.Y, RwHeaderY), clipRect.Right, clipRect.Bottom))
         End If
 
         index = 0
@@ -1697,8 +1701,8 @@ Public Class IconListControl
         Else
             g.FillRectangle(New Pen(Color.CornflowerBlue).Brush, iItemX + lOffsetX, iItemY + lHeaderHeight, iItemSizeX - lOffsetX, iItemSizeY)
             g.DrawRectangle(New Pen(Color.Red), iItemX + lOffsetX, iItemY + lHeaderHeight, iItemSizeX - 1 - lOffsetX, iItemSizeY - 1)
-            g.DrawLine(New Pen(Color.Red), iItemX + lOffsetX, iItemY + lHeaderHeight, iItemX + iItemSizeX - 1 - lOffsetX, iItemY + iItemSizeY - 1)
-            g.DrawLine(New Pen(Color.Red), iItemX + lOffsetX, iItemY + lHeaderHeight + iItemSizeY - 1, iItemX + iItemSizeX - 1 - lOffsetX, iItemY)
+            g.DrawLine(New Pen(Color.Red), iItemX + lOffsetX, iItemY + lHeaderHeight, iItemX + iItemSizeX - 1 - lOffsetX, iItemY + lHeaderHeight + iItemSizeY - 1)
+            g.DrawLine(New Pen(Color.Red), iItemX + lOffsetX, iItemY + lHeaderHeight + iItemSizeY - 1, iItemX + iItemSizeX - 1 - lOffsetX, iItemY + lHeaderHeight)
         End If
 
         ' Icon view, except for list type 4, draws the picture area and three text lines, then
@@ -2755,6 +2759,7 @@ Public Class IconListControl
         Dim bmDst As New Bitmap(rectNew.Width, rectNew.Height, bmSrc.PixelFormat)
         Dim gDst As Graphics = Graphics.FromImage(bmDst)
         gDst.DrawImage(bmSrc, 0, 0, rectNew.Width, rectNew.Height)
+        gDst.Dispose()
         Return bmDst
     End Function
 
@@ -2853,6 +2858,7 @@ Public Class IconListControl
         Dim bmpIcon As Bitmap = Nothing
 
         bmpIcon = ReadBitmapFromFile(sPath)
+        Dim bmpRead As Bitmap = bmpIcon
 
         If TypeOf bmpIcon Is Bitmap Then
 
@@ -2870,6 +2876,8 @@ Public Class IconListControl
                 Dim bmFull As New Bitmap(IL_ICON_PIC_SIZE_X, IL_ICON_PIC_SIZE_Y, bmpIcon.PixelFormat)
                 Dim bmGra As Graphics = Graphics.FromImage(bmFull)
                 bmGra.DrawImage(bmpIcon, 0, 0, IL_ICON_PIC_SIZE_X, IL_ICON_PIC_SIZE_Y)
+                bmGra.Dispose()
+                If bmpIcon IsNot bmpRead Then bmpIcon.Dispose()
                 bmpIcon = bmFull
 
             Else
@@ -2877,6 +2885,7 @@ Public Class IconListControl
                 bmpIcon = ResizeBitmap(bmpIcon, _
                     IL_ICON_PIC_SIZE_X, IL_ICON_PIC_SIZE_Y)
             End If
+            bmpRead.Dispose()
 
         End If
 
@@ -2922,7 +2931,7 @@ Public Class IconListControl
     Public Function GetTopItem() As Integer
         ' Reads the item at the top of the current scroll position. It returns -1 when that point
         ' lies past the last item.
-        Dim lY As Integer = RwHeaderY
+        Dim lY As Integer = 0
         Dim iItem As Integer = PointToItem(0, lY + m_lRwScrollValue)
         Return iItem
     End Function

@@ -485,7 +485,9 @@ Public Class RolloverControl
                 ' instead of waiting for the next paint message.
                 If Over = 0 Then
                     Over = 1
-                    Redraw(CreateGraphics)
+                    Using g As Graphics = Me.CreateGraphics()
+                        Redraw(g)
+                    End Using
 
                 End If
             Else
@@ -494,7 +496,9 @@ Public Class RolloverControl
                 'INFORMED OF A MOVE
                 If Over Then
                     Over = 0
-                    Redraw(CreateGraphics)
+                    Using g As Graphics = Me.CreateGraphics()
+                        Redraw(g)
+                    End Using
                 End If
             End If
         End If
@@ -819,6 +823,7 @@ Public Class RolloverControl
                 ' 11 = 4 lines, and a half box of 27 allows 2. With 0 lines the loop below never
                 ' runs, iFrom stays 0 and nothing is drawn.
                 iLines = (rect.Height - m_iRwTextMarginY) \ iLineHeight
+                If iLines > 9 Then ReDim fLines(iLines)
                 If iLines = 1 Then
                     'if just 1 line, truncate the single line
                     fLines(0) = TruncateString(g, sText, m_oFontTitleSmall, rect.Width - m_iRwTextMarginX, True)

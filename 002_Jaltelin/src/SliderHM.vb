@@ -67,7 +67,7 @@ Public Class SliderHM
         Set(ByVal value As Long)
             If (value <> m_lMin) Then
                 m_lMin = value
-                Me.Invalidate()
+                SetSliderThumb()
             End If
         End Set
     End Property
@@ -79,7 +79,7 @@ Public Class SliderHM
         Set(ByVal value As Long)
             If (value <> m_lMax) Then
                 m_lMax = value
-                Me.Invalidate()
+                SetSliderThumb()
             End If
         End Set
     End Property
@@ -242,6 +242,7 @@ Public Class SliderHM
             Me.Height = SHM_PANEL_SIZE_Y_MAX
         End If
         Call SetScrollSlopRect()
+        Call SetSliderThumb()
     End Sub
 
     Private Sub SliderHM_MouseDown(sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown
@@ -451,7 +452,9 @@ Public Class SliderHM
     End Sub
 
     Protected Sub Redraw()
-        Call Redraw(Me.CreateGraphics, New Rectangle(0, 0, Me.Width, Me.Height))
+        Using g As Graphics = Me.CreateGraphics()
+            Call Redraw(g, New Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
     End Sub
 
     ''' <summary>

@@ -61,7 +61,7 @@ Public Class SliderHS
         Set(lNewVal As Long)
             If lNewVal <> m_lMin Then
                 m_lMin = lNewVal
-                Me.Invalidate()
+                SetSliderThumb()
             End If
         End Set
     End Property
@@ -73,7 +73,7 @@ Public Class SliderHS
         Set(lNewVal As Long)
             If lNewVal <> m_lMax Then
                 m_lMax = lNewVal
-                Me.Invalidate()
+                SetSliderThumb()
             End If
         End Set
     End Property
@@ -154,6 +154,7 @@ Public Class SliderHS
         End If
 
         SetScrollSlopRect()
+        SetSliderThumb()
 
     End Sub
 
@@ -345,7 +346,9 @@ Public Class SliderHS
     Protected Sub Redraw()
 
         Dim r As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
-        Me.Redraw(Me.CreateGraphics, r)
+        Using g As Graphics = Me.CreateGraphics()
+            Me.Redraw(g, r)
+        End Using
 
     End Sub
 

@@ -70,6 +70,7 @@ Public Class SliderVL
 
         '//-----[set mouse detection area]----------------------------
         SetScrollSlopRect()
+        SetSliderThumb()
 
     End Sub
 
@@ -172,7 +173,7 @@ Public Class SliderVL
 
         Select Case iScrollAreaLocal
 
-            Case 2 '//scroll area above thumb
+            Case 6 '//scroll area below thumb, where Min is drawn
                 ' Steps toward Min by LargeChange, clamped at Min. With LargeChange 0 the value
                 ' never moves, yet the timer keeps restarting until release.
                 If m_lRwScrollValue > m_lRwScrollMin Then
@@ -186,7 +187,7 @@ Public Class SliderVL
                     tmrRepeat.Enabled = False
                 End If
 
-            Case 6 '//scroll area below thumb
+            Case 2 '//scroll area above thumb, where Max is drawn
                 ' Steps toward Max by LargeChange, clamped at Max.
                 If m_lRwScrollValue < m_lRwScrollMax Then
                     m_lRwScrollValue = m_lRwScrollValue + m_lRwScrollLargeChange
@@ -239,7 +240,9 @@ Public Class SliderVL
     End Sub
 
     Protected Sub Redraw()
-        Redraw(Me.CreateGraphics, New System.Drawing.Rectangle(0, 0, Me.Width, Me.Height))
+        Using g As Graphics = Me.CreateGraphics()
+            Redraw(g, New System.Drawing.Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
 
     End Sub
 
@@ -287,6 +290,8 @@ Public Class SliderVL
     ''' </summary>
     Private Sub ReloadImages()
         '//initialize
+        If m_bmpScale IsNot Nothing Then m_bmpScale.Dispose()
+        If m_bmpThumb IsNot Nothing Then m_bmpThumb.Dispose()
         m_bmpScale = Nothing
         m_bmpThumb = Nothing
         If m_sRwPath <> "" Then
@@ -384,10 +389,8 @@ Public Class SliderVL
             Return m_lRwScrollMin
         End Get
         Set(ByVal value As Long)
-            ' Changing the range does not move the thumb; it follows on the next value set or
-            ' page.
             m_lRwScrollMin = value
-            Me.Invalidate()
+            SetSliderThumb()
         End Set
     End Property
 
@@ -397,7 +400,7 @@ Public Class SliderVL
         End Get
         Set(ByVal value As Long)
             m_lRwScrollMax = value
-            Me.Invalidate()
+            SetSliderThumb()
         End Set
     End Property
 

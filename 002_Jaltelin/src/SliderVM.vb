@@ -81,6 +81,7 @@ Public Class SliderVM
         If Me.Height <> SVM_PANEL_SIZE_Y Then Me.Height = SVM_PANEL_SIZE_Y
 
         SetScrollSlopRect()
+        SetSliderThumb()
     End Sub
     Private Sub SliderVM_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If Not Me.Enabled Then
@@ -156,9 +157,9 @@ Public Class SliderVM
         End If
     End Sub
     ''' <summary>
-    ''' -1 means use the area of the current press. Area 2 lowers the value by RwScrollLargeChange
-    ''' and area 6 raises it, each clamped to the range. With the default RwScrollLargeChange of 0
-    ''' the value stays the same.
+    ''' -1 means use the area of the current press. Area 6 (below the thumb) lowers the value by
+    ''' RwScrollLargeChange and area 2 (above it) raises it, each clamped to the range. With the
+    ''' default RwScrollLargeChange of 0 the value stays the same.
     ''' </summary>
     Public Sub ScrollButtonIncrement(Optional ByVal iScrollArea As Integer = -1)
         Dim i As Integer
@@ -166,7 +167,7 @@ Public Class SliderVM
         If i = -1 Then i = ClickScrollArea
 
         Select Case i
-            Case 2
+            Case 6
                 If m_lRwScrollValue > m_lRwScrollMin Then
                     m_lRwScrollValue = m_lRwScrollValue - m_lRwScrollLargeChange
                     If m_lRwScrollValue < m_lRwScrollMin Then m_lRwScrollValue = m_lRwScrollMin
@@ -176,7 +177,7 @@ Public Class SliderVM
                     tmrRepeat.Enabled = False
                 End If
 
-            Case 6
+            Case 2
                 If m_lRwScrollValue < m_lRwScrollMax Then
                     m_lRwScrollValue = m_lRwScrollValue + m_lRwScrollLargeChange
                     If m_lRwScrollValue > m_lRwScrollMax Then m_lRwScrollValue = m_lRwScrollMax
@@ -210,7 +211,9 @@ Public Class SliderVM
         Redraw(g, clipRect)
     End Sub
     Protected Sub Redraw()
-        Redraw(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+        Using g As Graphics = Me.CreateGraphics()
+            Redraw(g, New Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
     End Sub
     Protected Sub Redraw(ByVal g As Graphics, ByVal clipRect As Rectangle)
         Dim r As New System.Drawing.Rectangle(0, 0, Me.Width, Me.Height)
@@ -311,7 +314,7 @@ Public Class SliderVM
         End Get
         Set(ByVal value As Long)
             m_lRwScrollMin = value
-            Me.Invalidate()
+            SetSliderThumb()
         End Set
     End Property
 
@@ -321,7 +324,7 @@ Public Class SliderVM
         End Get
         Set(ByVal value As Long)
             m_lRwScrollMax = value
-            Me.Invalidate()
+            SetSliderThumb()
         End Set
     End Property
 

@@ -45,8 +45,8 @@ Public Class VumControl
     Private Sub VumControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ReloadImages()
 
-        ' Scale height and dB range are taken once here, from the height at load. ResizeControl
-        ' does not update them.
+        ' The dB range is taken once here. ResizeControl keeps the scale height in step with the
+        ' height.
         m_iScaleY = Me.Height - VumPanelTopY
         m_fMinDB = VUM_MINIMUM_DB
         m_fMaxDB = VUM_MAXIMUM_DB
@@ -72,6 +72,7 @@ Public Class VumControl
             VumPanelPeakY = 1
         End If
         VumPanelTopY = Me.Height * VUM_PANEL_TOP_Y \ VUM_PANEL_SIZE_Y
+        m_iScaleY = Me.Height - VumPanelTopY
     End Sub
     Private Sub VumControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         ' Only a click in the over strip clears the clip indicator and raises this control's
@@ -138,7 +139,9 @@ Public Class VumControl
         Redraw(g, clipRect)
     End Sub
     Protected Sub Redraw()
-        Redraw(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+        Using g As Graphics = Me.CreateGraphics()
+            Redraw(g, New Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
     End Sub
     Protected Sub Redraw(ByVal g As Graphics, ByVal clipRect As Rectangle)
         Dim offColour As Color = Color.Red
@@ -161,7 +164,7 @@ Public Class VumControl
                 g.FillRectangle(New Pen(offColour).Brush, clipRectTop)
                 g.DrawRectangle(New Pen(onColour), 0, VumPanelTopY, clipRectTop.Width - 1, clipRectTop.Height - 1)
                 g.DrawLine(New Pen(onColour), 0, VumPanelTopY, Me.Width - 1, Me.Height - 1)
-                g.DrawLine(New Pen(onColour), 0, Me.Height - 1, clipRectTop.Width - 1, 0)
+                g.DrawLine(New Pen(onColour), 0, Me.Height - 1, clipRectTop.Width - 1, VumPanelTopY)
                 Exit Sub
             End If
 
@@ -192,7 +195,7 @@ Public Class VumControl
                     g.FillRectangle(New Pen(overColour).Brush, clipRectTop)
                     g.DrawRectangle(New Pen(onColour), 0, VumPanelTopY, clipRectTop.Width - 1, clipRectTop.Height - 1)
                     g.DrawLine(New Pen(onColour), 0, VumPanelTopY, Me.Width - 1, Me.Height - 1)
-                    g.DrawLine(New Pen(onColour), 0, Me.Height - 1, clipRectTop.Width - 1, 0)
+                    g.DrawLine(New Pen(onColour), 0, Me.Height - 1, clipRectTop.Width - 1, VumPanelTopY)
                 End If
             End If
 
@@ -211,7 +214,7 @@ Public Class VumControl
                     g.FillRectangle(New Pen(offColour).Brush, clipRectTop)
                     g.DrawRectangle(New Pen(onColour), 0, VumPanelTopY, clipRectTop.Width - 1, clipRectTop.Height - 1)
                     g.DrawLine(New Pen(onColour), 0, VumPanelTopY, Me.Width - 1, Me.Height - 1)
-                    g.DrawLine(New Pen(onColour), 0, Me.Height - 1, clipRectTop.Width - 1, 0)
+                    g.DrawLine(New Pen(onColour), 0, Me.Height - 1, clipRectTop.Width - 1, VumPanelTopY)
                 End If
             End If
 
@@ -231,6 +234,8 @@ Public Class VumControl
     Private Sub ReloadImages()
         ' Clear both first so a new path without one of the files drops the old image. Read errors
         ' are swallowed and leave Nothing.
+        If m_bmpOff IsNot Nothing Then m_bmpOff.Dispose()
+        If m_bmpOn IsNot Nothing Then m_bmpOn.Dispose()
         m_bmpOff = Nothing
         m_bmpOn = Nothing
         If m_sRwPath <> "" Then

@@ -468,7 +468,7 @@ Module modCtlDefs
             strt = GetKeyState(virtualKey)
         End If
 
-        flag = (strt And &H80)
+        flag = (strt And &H8000)
 
         If flag Then
             keyPressed = True
@@ -553,7 +553,10 @@ Module modCtlDefs
                 ' A file that another process still holds open for writing fails here and is
                 ' retried rather than reported.
                 stm = New FileStream(sPath, FileMode.Open)
-                bmRead = Bitmap.FromStream(stm)
+                ' The image keeps needing its stream, so a copy of it is kept and the stream closed.
+                Using bmStream As Image = Bitmap.FromStream(stm)
+                    bmRead = New Bitmap(bmStream)
+                End Using
                 stm.Close()                                             'Close File
                 stm.Dispose()
                 bDone = True
