@@ -380,7 +380,9 @@ Public Class FormFileRX
                         modFunction.logMessage("Start Processing DVD file: " & tmpFileName)
                     Else
                         modFunction.logMessage("Error in process folder: " & oriFolderName)
+                        ' processErrorFile has already taken the folder off the queue and moved on.
                         processErrorFile()
+                        Exit Sub
                     End If
                 End If
             End If
@@ -572,7 +574,9 @@ Public Class FormFileRX
                     modFunction.logMessage("Start Processing DVD file: " & tmpFileName)
                 Else
                     modFunction.logMessage("Error in process folder: " & dvdFolder)
+                    ' The folder is already in the error folder and the queue has moved on.
                     Me.processErrorFile()
+                    Exit Sub
                 End If
             End If
         End If
@@ -584,7 +588,7 @@ Public Class FormFileRX
         End If
     End Sub
 
-    Public Sub moveProcessedFile()
+    Public Sub moveProcessedFile(Optional ByVal iTry As Integer = 1)
         Try
             My.Computer.FileSystem.MoveFile(currentFile, archiveFolder & "\" & System.IO.Path.GetFileName(currentFile), True)
             modFunction.logMessage("Move original file: " & currentFile & " to folder: " & archiveFolder)
@@ -594,7 +598,7 @@ Public Class FormFileRX
             startNextFile()
         Catch ex As Exception
             ' These checks match English exception text. Any other failure retries after one
-            ' second, with no limit on the number of attempts.
+            ' second, up to ten attempts in all; then the file stays where it is.
             If ex.ToString.Contains("Cannot create a file when that file already exists.") Then
                 modFunction.logMessage("Cannot move file: " & currentFile & " to folder " & archiveFolder & ". Same name file already exists. Delete file.")
                 startNextFile()
@@ -608,11 +612,16 @@ Public Class FormFileRX
         Exit Sub
 ' Each retry calls the method again after a pause.
 TryCATCH:
+        If iTry >= 10 Then
+            modFunction.logMessage("Cannot move file: " & currentFile & " to folder " & archiveFolder & ".")
+            startNextFile()
+            Exit Sub
+        End If
         Thread.Sleep(1000)
-        moveProcessedFile()
+        moveProcessedFile(iTry + 1)
     End Sub
 
-    Public Sub moveProcessedFolder()
+    Public Sub moveProcessedFolder(Optional ByVal iTry As Integer = 1)
         Try
             My.Computer.FileSystem.MoveDirectory(currentFile, archiveFolder & "\" & System.IO.Path.GetFileName(currentFile), True)
             modFunction.logMessage("Move original folder: " & currentFile & " to folder: " & archiveFolder)
@@ -635,8 +644,13 @@ TryCATCH:
         End Try
         Exit Sub
 TryCATCH:
+        If iTry >= 10 Then
+            modFunction.logMessage("Cannot move folder: " & currentFile & " to folder " & archiveFolder & ".")
+            startNextFile()
+            Exit Sub
+        End If
         Thread.Sleep(1000)
-        moveProcessedFolder()
+        moveProcessedFolder(iTry + 1)
     End Sub
 
     Private Sub btnBacktoSgmR_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenSgmR.Click
@@ -648,7 +662,7 @@ TryCATCH:
         End If
     End Sub
 
-    Private Sub moveOrDeleteErrorFiles()
+    Private Sub moveOrDeleteErrorFiles(Optional ByVal iTry As Integer = 1)
         Try
             If File.Exists(currentFile) Then
             Else
@@ -674,12 +688,17 @@ TryCATCH:
         End Try
         Exit Sub
 TryCATCH:
+        If iTry >= 10 Then
+            modFunction.logMessage("Cannot move error file: " & currentFile & " to folder " & errorFolder & ".")
+            startNextFile()
+            Exit Sub
+        End If
         Thread.Sleep(1000)
-        moveOrDeleteErrorFiles()
+        moveOrDeleteErrorFiles(iTry + 1)
 
     End Sub
 
-    Private Sub moveOrDeleteErrorFolder()
+    Private Sub moveOrDeleteErrorFolder(Optional ByVal iTry As Integer = 1)
         Try
             If Directory.Exists(currentFile) Then
             Else
@@ -704,8 +723,13 @@ TryCATCH:
         End Try
         Exit Sub
 TryCATCH:
+        If iTry >= 10 Then
+            modFunction.logMessage("Cannot move error folder: " & currentFile & " to folder " & errorFolder & ".")
+            startNextFile()
+            Exit Sub
+        End If
         Thread.Sleep(2000)
-        moveOrDeleteErrorFolder()
+        moveOrDeleteErrorFolder(iTry + 1)
 
     End Sub
 

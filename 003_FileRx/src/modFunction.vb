@@ -420,7 +420,7 @@ Module modFunction
         End If
 
         ' Any exception is swallowed, so a failed write or a Nothing frmFileRX never reaches the
-        ' caller.
+        ' caller; the file is closed either way.
         Try
             ' The file name is rebuilt from DateTime.Today on every call, so each day gets its own
             ' log file.
@@ -444,7 +444,7 @@ Module modFunction
             writer.WriteLine(vInfo)
             writer.Close()
         Catch ex As Exception
-
+            If writer IsNot Nothing Then writer.Close()
         End Try
     End Sub
 

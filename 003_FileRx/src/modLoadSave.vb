@@ -123,6 +123,7 @@ Module modLoadSave
                 AppConfigClass = AppDataSerializer.Deserialize(AppConfigReader)
                 AppConfigReader.Close()
             Catch ex As Exception
+                If AppConfigReader IsNot Nothing Then AppConfigReader.Close()
                 Return False
             End Try
 

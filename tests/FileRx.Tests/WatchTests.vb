@@ -68,6 +68,42 @@ Public Class WatchTests
     End Sub
 
     <Fact>
+    Public Sub ADvdFolderWhoseTitleSetCannotBeSavedEndsInErrorAndTheOthersGoOn()
+        Run(Sub()
+                ' An empty VOB opens nothing, so its title set has nothing to save.
+                Dim form = StartNew(Sub()
+                                        For Each dvd In {"First", "Second", "Good"}
+                                            Dim ts = Path.Combine(Folder("Watch"), dvd, "VIDEO_TS")
+                                            Directory.CreateDirectory(ts)
+                                            IO.File.WriteAllBytes(Path.Combine(ts, "VTS_01_1.VOB"), If(dvd = "First", New Byte() {}, Video(0.2)))
+                                        Next
+                                        IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "Second", "VIDEO_TS", "VTS_02_1.VOB"), New Byte() {})
+                                    End Sub)
+                Assert.True(WaitFor(Function() Directory.Exists(Path.Combine(Folder("Archive"), "Good")), 30000), form.txtboxLogs.Text)
+                Assert.True(WaitFor(Function() Directory.Exists(Path.Combine(Folder("Error"), "Second")), 10000), form.txtboxLogs.Text)
+                Assert.True(Directory.Exists(Path.Combine(Folder("Error"), "First")))
+                Assert.Equal({"Good_01.mpg", "Second_01.mpg"}, Directory.GetFiles(Folder("Output")).Select(AddressOf Path.GetFileName).OrderBy(Function(name) name))
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AProcessedFileThatCannotBeArchivedStaysAndTheNextOneGoesOn()
+        Run(Sub()
+                ' A folder of the same name in the archive takes the file's place for good.
+                Dim form = Start(Sub()
+                                     Directory.CreateDirectory(Path.Combine(Folder("Archive"), "a.mpg"))
+                                     IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "a.mpg"), Video(0.1))
+                                     IO.File.WriteAllBytes(Path.Combine(Folder("Watch"), "b.mpg"), Video(0.1))
+                                 End Sub)
+                Dim refused = "Cannot move file: " & Path.Combine(Path.GetFullPath(watchFolder), "a.mpg")
+                Assert.True(WaitFor(Function() IO.File.Exists(Path.Combine(Folder("Archive"), "b.mpg")) AndAlso form.txtboxLogs.Text.Contains(refused), 40000), form.txtboxLogs.Text)
+                Assert.True(IO.File.Exists(Path.Combine(Folder("Watch"), "a.mpg")))
+                Quit(form)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ThePurgeDeletesOldArchivedItemsAndKeepsYoungOnes()
         Run(Sub()
                 Dim form = Start(Sub()
