@@ -689,7 +689,14 @@ namespace AxVRDEditOCXLib
         {
             if (!NavigationIsVideoLoaded())
                 return 0;
-            File.WriteAllText(MetadataPath, ProjectXml(path, cuts));
+            try
+            {
+                File.WriteAllText(MetadataPath, ProjectXml(path, cuts));
+            }
+            catch (Exception e) when (e is IOException || e is UnauthorizedAccessException)
+            {
+                return 0;
+            }
             return 1;
         }
 

@@ -105,7 +105,7 @@ Public Class FormFileRX
         Catch ex As Exception
             ' On any other exception the timer stays enabled, so the move is tried again one
             ' second later.
-            If ex.ToString.StartsWith("Cannot create a file when that file already exists.") Then
+            If ex.Message.StartsWith("Cannot create a file when that file already exists.") Then
                 logMessage("Cannot move file: " & currentFile & " to folder " & archiveFolder & ". Same name file already exists. Delete file.")
                 timerMoveFile.Enabled = False
                 currentIndex += 1
@@ -136,7 +136,7 @@ Public Class FormFileRX
                 timerWatchFolder.Enabled = IIf(iWatching = 1, True, False)
             End If
         Catch ex As Exception
-            If ex.ToString.StartsWith("Cannot create a file when that file already exists.") Then
+            If ex.Message.StartsWith("Cannot create a file when that file already exists.") Then
                 logMessage("Cannot move move file: " & currentFile & " to folder " & errorFolder & ". Delete file.")
                 My.Computer.FileSystem.DeleteFile(currentFile)
             End If
@@ -144,10 +144,12 @@ Public Class FormFileRX
     End Sub
 
     Private Sub FormFileRX_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is turned into minimizing, which the Resize handler turns into hiding to the
-        ' tray.
-        Me.WindowState = FormWindowState.Minimized
-        e.Cancel = 1
+        ' A close by the user is turned into minimizing, which the Resize handler turns into hiding
+        ' to the tray. An exit or a shutdown closes the window.
+        If e.CloseReason = CloseReason.UserClosing Then
+            Me.WindowState = FormWindowState.Minimized
+            e.Cancel = 1
+        End If
     End Sub
     Private Sub NotifyIcon1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseDoubleClick
 

@@ -930,8 +930,8 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub SaveVideoWMetadataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveVideoWMetadataToolStripMenuItem.Click
-        AxVRDEditOCX1.RWWriteMetadata()
-        bDirty = 0
+        ' Only a return value of 1 counts as written, as in saveFileMetadata.
+        If AxVRDEditOCX1.RWWriteMetadata() = 1 Then bDirty = 0
     End Sub
 
 End Class

@@ -228,6 +228,8 @@ Partial Public Class FormMain
             Next
 
             SaveFileDialogMediaFile.Filter = strExt.Substring(0, strExt.Length - 1)
+            ' The export turns the prompt off; this save writes the chosen name itself.
+            SaveFileDialogMediaFile.OverwritePrompt = True
             If SaveFileDialogMediaFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 strSegPath = SaveFileDialogMediaFile.FileName
             Else

@@ -290,8 +290,8 @@ Partial Public Class FormMain
 
         ' One cut spans the whole video.
         AxVRDEditOCX1.CutListAddCut(0, AxVRDEditOCX1.NavigationGetVideoLength, 0, 0, True)
-        ' Relative path, resolved against the working directory. A missing file throws.
-        strAutoSegment = IO.File.ReadAllText("AutoSegment.xml")
+        ' Read from the program folder. A missing file throws.
+        strAutoSegment = IO.File.ReadAllText(Application.StartupPath & "\AutoSegment.xml")
         Dim strFile1 As String
 
         'Save project
@@ -310,7 +310,7 @@ Partial Public Class FormMain
         aboutBox.ShowDialog()
 
         strLogPath = Path.GetDirectoryName(strLogPath)
-        strAutoSegment = IO.File.ReadAllText("Savedfile.xml")
+        strAutoSegment = IO.File.ReadAllText(strFile1 & ".xml")
 
         'Load project segments
 

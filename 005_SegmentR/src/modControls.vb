@@ -444,7 +444,8 @@ Module modControls
                     iNewMaskX = iNewMaskX - 1
                 End If
 
-                If Char.IsDigit(c) Then
+                ' Digits beyond the template's slots are dropped, as the oldest ones.
+                If Char.IsDigit(c) And iNewMaskX >= 0 Then
                     sNewText = sNewText.Substring(0, iNewMaskX) & c & sNewText.Substring(iNewMaskX + 1)
                     iNewMaskX -= 1
                     bNewDigit = True

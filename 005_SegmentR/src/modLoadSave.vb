@@ -87,6 +87,7 @@ Module modLoadSave
             x.Serialize(writer, data)
             writer.Close()
         Catch ex As Exception
+            If writer IsNot Nothing Then writer.Close()
             MsgBox(ex.ToString)
         End Try
     End Sub
@@ -105,6 +106,7 @@ Module modLoadSave
             data = CType(x.Deserialize(reader), appData)
             reader.Close()
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             Exit Sub
         End Try
         Try
@@ -144,6 +146,7 @@ Module modLoadSave
                 data = CType(x.Deserialize(reader), appData)
                 reader.Close()
             Catch ex As Exception
+                If reader IsNot Nothing Then reader.Close()
                 Exit Sub
             End Try
             exeLocation = data.xmlExeLocation

@@ -196,6 +196,11 @@ Public Class EditTests
                 Dim file = form.AxVRDEditOCX1.FileGetOpenFilePath()
                 AddSegment(form, 1, 2)
                 Assert.Equal(1, CInt(Field(form, "bDirty")))
+                ' A folder in the metadata file's place cannot be written, so the changes stay unsaved.
+                Directory.CreateDirectory(file & ".cuts.xml")
+                form.SaveVideoWMetadataToolStripMenuItem.PerformClick()
+                Assert.Equal(1, CInt(Field(form, "bDirty")))
+                Directory.Delete(file & ".cuts.xml")
                 Click(form.rolSaveFile)
                 Assert.Equal(0, CInt(Field(form, "bDirty")))
                 form.CloseVideoToolStripMenuItem.PerformClick()
@@ -269,6 +274,9 @@ Public Class EditTests
                 form.tmCurrent.Text = "00:01:00:15"
                 CallMethod(form.tmCurrent, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                 Assert.Equal(60 * Second + 15 * ocx.NavigationGetFrameLength() + 100000UL, ocx.NavigationGetPosition())
+                ' A digit typed over a separator gives one digit too many; the oldest one is dropped.
+                form.tmIn.Text = "00:00:10500"
+                Assert.Equal("00:01:05;00", form.tmIn.Text)
                 Dim letter As New KeyEventArgs(Keys.A)
                 CallMethod(form.tmOut, "OnKeyDown", letter)
                 Assert.True(letter.SuppressKeyPress)

@@ -38,6 +38,14 @@ Public Class FileRxModeTests
                 Assert.NotNull(frmMain)
                 Assert.True(frmMain.Visible)
                 Assert.False(rx.Visible)
+
+                ' Closing the window only minimises it; an exit or a shutdown closes it.
+                rx.Show()
+                rx.Close()
+                Assert.False(rx.IsDisposed)
+                Dim exiting As New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
+                CallMethod(rx, "OnFormClosing", exiting)
+                Assert.False(exiting.Cancel)
                 rx.Dispose()
                 Quit(frmMain)
             End Sub)

@@ -28,6 +28,14 @@ Public Class OutputTests
                 Assert.Equal(2, form.AxVRDEditOCX1.CutListGetCount())
                 Assert.Equal(2 * Second, form.AxVRDEditOCX1.CutListGetCutStart(1))
                 Assert.Equal(0, CInt(Field(form, "bDirty")))
+
+                ' Saving the whole video over one of them asks first, and Cancel keeps it.
+                Dim existing = Path.Combine(folder, "show_01.mpg")
+                Answer(DialogResult.Cancel, Sub(f) ChooseFile(f, existing))
+                Answer(DialogResult.Cancel)
+                form.SaveVideoWMetadataAsToolStripMenuItem.PerformClick()
+                Assert.Contains("already exists", Shown.Last())
+                Assert.Equal(1000000L, New FileInfo(existing).Length)
                 Quit(form)
             End Sub)
     End Sub
@@ -72,7 +80,11 @@ Public Class OutputTests
                 Next
                 Dim form = Start()
                 Drop(form, MakeFile("show.mpg", data))
+                ' A working folder other than the program's, as a file dialog or a shortcut leaves it.
+                Dim working = Environment.CurrentDirectory
+                Environment.CurrentDirectory = Path.GetTempPath()
                 Click(form.rolAutoSegment)
+                Environment.CurrentDirectory = working
                 Assert.Equal(2, form.AxVRDEditOCX1.CutListGetCount())
                 Assert.Equal(1 * Second, form.AxVRDEditOCX1.CutListGetCutEnd(0))
                 Assert.Equal(11000000UL, form.AxVRDEditOCX1.CutListGetCutStart(1))
