@@ -2931,8 +2931,7 @@ Public Class IconListControl
     Public Function GetTopItem() As Integer
         ' Reads the item at the top of the current scroll position. It returns -1 when that point
         ' lies past the last item.
-        Dim lY As Integer = 0
-        Dim iItem As Integer = PointToItem(0, lY + m_lRwScrollValue)
+        Dim iItem As Integer = PointToItem(0, m_lRwScrollValue)
         Return iItem
     End Function
 
