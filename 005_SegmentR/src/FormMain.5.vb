@@ -308,6 +308,7 @@ Partial Public Class FormMain
         aboutBox = New DialogSaving("Processing File...")
         ' Modal, so Savedfile.xml is only read after the dialog closes.
         aboutBox.ShowDialog()
+        aboutBox.Dispose()
 
         strLogPath = Path.GetDirectoryName(strLogPath)
         strAutoSegment = IO.File.ReadAllText(strFile1 & ".xml")
