@@ -69,7 +69,6 @@ namespace AxVRDEditOCXLib
             // or after attaching failed, throws InvalidActiveXStateException naming the method.
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowThumbnailParamsDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowThumbnailParamsDialog();
-            return;
         }
         
 
@@ -77,11 +76,10 @@ namespace AxVRDEditOCXLib
         /// The five values are forwarded as they are. This wrapper applies no range checks to the
         /// mode or the timecode fields.
         /// </summary>
-        public virtual void UISetFirstFrameTimecode(System.UInt16/*UInt16*/ nOffsetMode, System.UInt16/*UInt16*/ iHours, System.UInt16/*UInt16*/ iMinutes, System.UInt16/*UInt16*/ iSeconds, System.UInt16/*UInt16*/ iFrame)
+        public virtual void UISetFirstFrameTimecode(System.UInt16 nOffsetMode, System.UInt16 iHours, System.UInt16 iMinutes, System.UInt16 iSeconds, System.UInt16 iFrame)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UISetFirstFrameTimecode", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UISetFirstFrameTimecode(nOffsetMode, iHours, iMinutes, iSeconds, iFrame);
-            return;
         }
         
 
@@ -89,15 +87,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UITogglePreviewMode", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UITogglePreviewMode();
-            return;
         }
         
 
         public virtual System.Boolean UIIsPreviewModeActive()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIIsPreviewModeActive", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.UIIsPreviewModeActive();
-            return ret;
+            return ocx.UIIsPreviewModeActive();
         }
         
 
@@ -105,15 +101,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIToggleNavigationSlider", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIToggleNavigationSlider();
-            return;
         }
         
 
         public virtual System.Boolean UIIsNavigationSliderVisible()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIIsNavigationSliderVisible", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.UIIsNavigationSliderVisible();
-            return ret;
+            return ocx.UIIsNavigationSliderVisible();
         }
         
 
@@ -121,15 +115,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIToggleClosedCaptions", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIToggleClosedCaptions();
-            return;
         }
         
 
         public virtual System.Boolean UIIsClosedCaptionsActive()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIIsClosedCaptionsActive", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.UIIsClosedCaptionsActive();
-            return ret;
+            return ocx.UIIsClosedCaptionsActive();
         }
         
 
@@ -137,87 +129,76 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowRegisterDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowRegisterDialog();
-            return;
         }
         
 
-        public virtual void UISetVolume(System.UInt16/*UInt16*/ iLevel)
+        public virtual void UISetVolume(System.UInt16 iLevel)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UISetVolume", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UISetVolume(iLevel);
-            return;
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetVideoWindowLeft()
+        public virtual System.UInt32 UIGetVideoWindowLeft()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetVideoWindowLeft", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetVideoWindowLeft();
-            return ret;
+            return ocx.UIGetVideoWindowLeft();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetVideoWindowTop()
+        public virtual System.UInt32 UIGetVideoWindowTop()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetVideoWindowTop", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetVideoWindowTop();
-            return ret;
+            return ocx.UIGetVideoWindowTop();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetVideoWindowWidth()
+        public virtual System.UInt32 UIGetVideoWindowWidth()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetVideoWindowWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetVideoWindowWidth();
-            return ret;
+            return ocx.UIGetVideoWindowWidth();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetVideoWindowHeight()
+        public virtual System.UInt32 UIGetVideoWindowHeight()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetVideoWindowHeight", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetVideoWindowHeight();
-            return ret;
+            return ocx.UIGetVideoWindowHeight();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetNavbarLeft()
+        public virtual System.UInt32 UIGetNavbarLeft()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetNavbarLeft", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetNavbarLeft();
-            return ret;
+            return ocx.UIGetNavbarLeft();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetNavbarTop()
+        public virtual System.UInt32 UIGetNavbarTop()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetNavbarTop", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetNavbarTop();
-            return ret;
+            return ocx.UIGetNavbarTop();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetNavbarWidth()
+        public virtual System.UInt32 UIGetNavbarWidth()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetNavbarWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetNavbarWidth();
-            return ret;
+            return ocx.UIGetNavbarWidth();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ UIGetNavbarHeight()
+        public virtual System.UInt32 UIGetNavbarHeight()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetNavbarHeight", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.UIGetNavbarHeight();
-            return ret;
+            return ocx.UIGetNavbarHeight();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ UIGetFirstFrameTimecode()
+        public virtual System.UInt64 UIGetFirstFrameTimecode()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIGetFirstFrameTimecode", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.UIGetFirstFrameTimecode();
-            return ret;
+            return ocx.UIGetFirstFrameTimecode();
         }
         
 
@@ -225,7 +206,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowStreamInternals", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowStreamInternals();
-            return;
         }
         
 
@@ -233,7 +213,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIToggleAudioMeters", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIToggleAudioMeters();
-            return;
         }
         
 
@@ -241,15 +220,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowEditProfilesDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowEditProfilesDialog();
-            return;
         }
         
 
-        public virtual System.String HelperGetFormattedTime(System.UInt64/*UInt64*/ dsTime)
+        public virtual System.String HelperGetFormattedTime(System.UInt64 dsTime)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetFormattedTime", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.HelperGetFormattedTime(dsTime);
-            return ret;
+            return ocx.HelperGetFormattedTime(dsTime);
         }
         
 
@@ -257,11 +234,10 @@ namespace AxVRDEditOCXLib
         /// Takes signed ints, unlike UISetFirstFrameTimecode, which takes UInt16 for the same kind
         /// of fields. Callers must supply the type each method declares.
         /// </summary>
-        public virtual System.UInt64/*UInt64*/ HelperGetDSFromTimecode(System.Int32 iHours, System.Int32 iMinutes, System.Int32 iSeconds, System.Int32 iFrame)
+        public virtual System.UInt64 HelperGetDSFromTimecode(System.Int32 iHours, System.Int32 iMinutes, System.Int32 iSeconds, System.Int32 iFrame)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetDSFromTimecode", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.HelperGetDSFromTimecode(iHours, iMinutes, iSeconds, iFrame);
-            return ret;
+            return ocx.HelperGetDSFromTimecode(iHours, iMinutes, iSeconds, iFrame);
         }
         
 
@@ -271,16 +247,14 @@ namespace AxVRDEditOCXLib
         public virtual System.Boolean HelperRegisterKey(System.String szName, System.String szKey)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperRegisterKey", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.HelperRegisterKey(szName, szKey);
-            return ret;
+            return ocx.HelperRegisterKey(szName, szKey);
         }
         
 
         public virtual System.String HelperGetLogPath()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetLogPath", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.HelperGetLogPath();
-            return ret;
+            return ocx.HelperGetLogPath();
         }
         
 
@@ -288,130 +262,114 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperDisplayLog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.HelperDisplayLog();
-            return;
         }
         
 
         public virtual System.String HelperCreateSafeSaveName(System.String szFilename)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperCreateSafeSaveName", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.HelperCreateSafeSaveName(szFilename);
-            return ret;
+            return ocx.HelperCreateSafeSaveName(szFilename);
         }
         
 
-        public virtual System.UInt16/*UInt16*/ HelperGetCurrentBuildNumber()
+        public virtual System.UInt16 HelperGetCurrentBuildNumber()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetCurrentBuildNumber", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.HelperGetCurrentBuildNumber();
-            return ret;
+            return ocx.HelperGetCurrentBuildNumber();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ HelperGetFrameNumberFromDS(System.UInt64/*UInt64*/ dsTime)
+        public virtual System.UInt32 HelperGetFrameNumberFromDS(System.UInt64 dsTime)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetFrameNumberFromDS", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.HelperGetFrameNumberFromDS(dsTime);
-            return ret;
+            return ocx.HelperGetFrameNumberFromDS(dsTime);
         }
         
 
-        public virtual System.String HelperGetFormattedTimeWithoutOffset(System.UInt64/*UInt64*/ dsTime)
+        public virtual System.String HelperGetFormattedTimeWithoutOffset(System.UInt64 dsTime)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetFormattedTimeWithoutOffset", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.HelperGetFormattedTimeWithoutOffset(dsTime);
-            return ret;
+            return ocx.HelperGetFormattedTimeWithoutOffset(dsTime);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ HelperGetDSFromFrameNumber(System.Int32 iFrame)
+        public virtual System.UInt64 HelperGetDSFromFrameNumber(System.Int32 iFrame)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetDSFromFrameNumber", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.HelperGetDSFromFrameNumber(iFrame);
-            return ret;
+            return ocx.HelperGetDSFromFrameNumber(iFrame);
         }
         
 
         public virtual System.Boolean HelperIsRegistered()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperIsRegistered", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.HelperIsRegistered();
-            return ret;
+            return ocx.HelperIsRegistered();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ HelperGetDSFromTimecodeString(System.String szTimecode)
+        public virtual System.UInt64 HelperGetDSFromTimecodeString(System.String szTimecode)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetDSFromTimecodeString", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.HelperGetDSFromTimecodeString(szTimecode);
-            return ret;
+            return ocx.HelperGetDSFromTimecodeString(szTimecode);
         }
         
 
         public virtual VRDEditOCXLib.LICENSE_STATUS HelperGetLicenseModuleStatus(System.String szModuleName)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetLicenseModuleStatus", AxHost.ActiveXInvokeKind.MethodInvoke);
-            VRDEditOCXLib.LICENSE_STATUS ret = (VRDEditOCXLib.LICENSE_STATUS)ocx.HelperGetLicenseModuleStatus(szModuleName);
-            return ret;
+            return ocx.HelperGetLicenseModuleStatus(szModuleName);
         }
         
 
-        public virtual System.UInt32/*UInt32*/ HelperGetLicenseModuleDaysRemaining(System.String szModuleName)
+        public virtual System.UInt32 HelperGetLicenseModuleDaysRemaining(System.String szModuleName)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("HelperGetLicenseModuleDaysRemaining", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.HelperGetLicenseModuleDaysRemaining(szModuleName);
-            return ret;
+            return ocx.HelperGetLicenseModuleDaysRemaining(szModuleName);
         }
         
 
         /// <summary>
         /// Returns the control's UInt16 result unchanged.
         /// </summary>
-        public virtual System.UInt16/*UInt16*/ Undo()
+        public virtual System.UInt16 Undo()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("Undo", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.Undo();
-            return ret;
+            return ocx.Undo();
         }
         
 
         public virtual System.Boolean IsUndoAvailable()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("IsUndoAvailable", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.IsUndoAvailable();
-            return ret;
+            return ocx.IsUndoAvailable();
         }
         
 
-        public virtual System.UInt16/*UInt16*/ Redo()
+        public virtual System.UInt16 Redo()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("Redo", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.Redo();
-            return ret;
+            return ocx.Redo();
         }
         
 
         public virtual System.Boolean IsRedoAvailable()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("IsRedoAvailable", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.IsRedoAvailable();
-            return ret;
+            return ocx.IsRedoAvailable();
         }
         
 
         public virtual System.Boolean SetOption(System.String szOptionName, System.String szOptionValue)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("SetOption", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.SetOption(szOptionName, szOptionValue);
-            return ret;
+            return ocx.SetOption(szOptionName, szOptionValue);
         }
         
 
         public virtual System.String GetOption(System.String szOptionName)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("GetOption", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.GetOption(szOptionName);
-            return ret;
+            return ocx.GetOption(szOptionName);
         }
         
 
@@ -419,15 +377,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("AudioSetAdjustedVolume", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.AudioSetAdjustedVolume(fAdjustedVolume);
-            return;
         }
         
 
-        public virtual System.Int32 AudioSetMeterOptions(System.String szAlgorithm, System.UInt32/*UInt32*/ iAttackMS, System.UInt32/*UInt32*/ iDecayMS, System.UInt32/*UInt32*/ iPeakDecayMS)
+        public virtual System.Int32 AudioSetMeterOptions(System.String szAlgorithm, System.UInt32 iAttackMS, System.UInt32 iDecayMS, System.UInt32 iPeakDecayMS)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("AudioSetMeterOptions", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Int32 ret = (System.Int32)ocx.AudioSetMeterOptions(szAlgorithm, iAttackMS, iDecayMS, iPeakDecayMS);
-            return ret;
+            return ocx.AudioSetMeterOptions(szAlgorithm, iAttackMS, iDecayMS, iPeakDecayMS);
         }
         
 
@@ -438,39 +394,34 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("AudioEnableMetering", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.AudioEnableMetering(bEnable);
-            return;
         }
         
 
-        public virtual void AudioSelectStream(System.UInt16/*UInt16*/ iStreamIndex)
+        public virtual void AudioSelectStream(System.UInt16 iStreamIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("AudioSelectStream", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.AudioSelectStream(iStreamIndex);
-            return;
         }
         
 
-        public virtual System.UInt16/*UInt16*/ AudioGetStreamCount()
+        public virtual System.UInt16 AudioGetStreamCount()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("AudioGetStreamCount", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.AudioGetStreamCount();
-            return ret;
+            return ocx.AudioGetStreamCount();
         }
         
 
-        public virtual System.String AudioGetStreamName(System.UInt16/*UInt16*/ iStreamIndex)
+        public virtual System.String AudioGetStreamName(System.UInt16 iStreamIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("AudioGetStreamName", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.AudioGetStreamName(iStreamIndex);
-            return ret;
+            return ocx.AudioGetStreamName(iStreamIndex);
         }
         
 
-        public virtual System.UInt16/*UInt16*/ AudioGetSelectedStreamIndex()
+        public virtual System.UInt16 AudioGetSelectedStreamIndex()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("AudioGetSelectedStreamIndex", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.AudioGetSelectedStreamIndex();
-            return ret;
+            return ocx.AudioGetSelectedStreamIndex();
         }
         
 
@@ -478,11 +429,10 @@ namespace AxVRDEditOCXLib
         /// The output structure handle is passed as a UInt32. Its meaning and lifetime belong to
         /// the control.
         /// </summary>
-        public virtual System.UInt32/*UInt32*/ OutputGetVideoFrame(System.UInt32/*UInt32*/ hOutputStruct)
+        public virtual System.UInt32 OutputGetVideoFrame(System.UInt32 hOutputStruct)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("OutputGetVideoFrame", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.OutputGetVideoFrame(hOutputStruct);
-            return ret;
+            return ocx.OutputGetVideoFrame(hOutputStruct);
         }
         
 
@@ -490,43 +440,38 @@ namespace AxVRDEditOCXLib
         /// The stream number is signed Int16, while the other stream indexes in this class are
         /// UInt16.
         /// </summary>
-        public virtual System.UInt32/*UInt32*/ OutputGetAudioFrame(System.UInt32/*UInt32*/ hOutputStruct, System.Int16 iStreamNum)
+        public virtual System.UInt32 OutputGetAudioFrame(System.UInt32 hOutputStruct, System.Int16 iStreamNum)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("OutputGetAudioFrame", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.OutputGetAudioFrame(hOutputStruct, iStreamNum);
-            return ret;
+            return ocx.OutputGetAudioFrame(hOutputStruct, iStreamNum);
         }
         
 
-        public virtual System.UInt32/*UInt32*/ OutputGetClassContext()
+        public virtual System.UInt32 OutputGetClassContext()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("OutputGetClassContext", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.OutputGetClassContext();
-            return ret;
+            return ocx.OutputGetClassContext();
         }
         
 
         public virtual System.Int32 RWFileOpen(System.String szName)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("RWFileOpen", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Int32 ret = (System.Int32)ocx.RWFileOpen(szName);
-            return ret;
+            return ocx.RWFileOpen(szName);
         }
         
 
         public virtual System.Int32 RWWriteMetadata()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("RWWriteMetadata", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Int32 ret = (System.Int32)ocx.RWWriteMetadata();
-            return ret;
+            return ocx.RWWriteMetadata();
         }
         
 
         public virtual System.String RWGetMetadataString()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("RWGetMetadataString", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.RWGetMetadataString();
-            return ret;
+            return ocx.RWGetMetadataString();
         }
         
 
@@ -537,32 +482,28 @@ namespace AxVRDEditOCXLib
         public virtual System.Int32 RWClearMetatadata()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("RWClearMetatadata", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Int32 ret = (System.Int32)ocx.RWClearMetatadata();
-            return ret;
+            return ocx.RWClearMetatadata();
         }
         
 
         public virtual System.Boolean FileOpen(System.String szFilename)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileOpen", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.FileOpen(szFilename);
-            return ret;
+            return ocx.FileOpen(szFilename);
         }
         
 
         public virtual System.Boolean FileSaveAs(System.String szFilename, System.String szProfile)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileSaveAs", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.FileSaveAs(szFilename, szProfile);
-            return ret;
+            return ocx.FileSaveAs(szFilename, szProfile);
         }
         
 
         public virtual System.Boolean FileSaveProjectAs(System.String szFilename)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileSaveProjectAs", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.FileSaveProjectAs(szFilename);
-            return ret;
+            return ocx.FileSaveProjectAs(szFilename);
         }
         
 
@@ -570,42 +511,37 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileClose", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.FileClose();
-            return;
         }
         
 
         public virtual System.String FileGetOpenFilePath()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileGetOpenFilePath", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.FileGetOpenFilePath();
-            return ret;
+            return ocx.FileGetOpenFilePath();
         }
         
 
         public virtual System.String FileGetOpenProjectPath()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileGetOpenProjectPath", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.FileGetOpenProjectPath();
-            return ret;
+            return ocx.FileGetOpenProjectPath();
         }
         
 
         /// <summary>
         /// The mux rate, type and flags are forwarded without validation.
         /// </summary>
-        public virtual void FileSetTSOutputMuxRate(System.UInt32/*UInt32*/ iMuxRateBPS, System.Boolean bOmitNullPackets, System.UInt16/*UInt16*/ iMuxType, System.Boolean bAbortOnUnderflow)
+        public virtual void FileSetTSOutputMuxRate(System.UInt32 iMuxRateBPS, System.Boolean bOmitNullPackets, System.UInt16 iMuxType, System.Boolean bAbortOnUnderflow)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileSetTSOutputMuxRate", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.FileSetTSOutputMuxRate(iMuxRateBPS, bOmitNullPackets, iMuxType, bAbortOnUnderflow);
-            return;
         }
         
 
         public virtual System.Boolean FileHasUnsavedEdits()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileHasUnsavedEdits", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.FileHasUnsavedEdits();
-            return ret;
+            return ocx.FileHasUnsavedEdits();
         }
         
 
@@ -613,47 +549,41 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileAbortOutput", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.FileAbortOutput();
-            return;
         }
         
 
         public virtual System.String FileGetProgramInfoXML()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileGetProgramInfoXML", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.FileGetProgramInfoXML();
-            return ret;
+            return ocx.FileGetProgramInfoXML();
         }
         
 
-        public virtual void FileSetOutputTimecodeStart(System.UInt16/*UInt16*/ nMode, System.UInt16/*UInt16*/ iHours, System.UInt16/*UInt16*/ iMinutes, System.UInt16/*UInt16*/ iSeconds, System.UInt16/*UInt16*/ iFrame)
+        public virtual void FileSetOutputTimecodeStart(System.UInt16 nMode, System.UInt16 iHours, System.UInt16 iMinutes, System.UInt16 iSeconds, System.UInt16 iFrame)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileSetOutputTimecodeStart", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.FileSetOutputTimecodeStart(nMode, iHours, iMinutes, iSeconds, iFrame);
-            return;
         }
         
 
-        public virtual System.UInt32/*UInt32*/ FileGetCurrentPID(System.UInt16/*UInt16*/ nStream)
+        public virtual System.UInt32 FileGetCurrentPID(System.UInt16 nStream)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileGetCurrentPID", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.FileGetCurrentPID(nStream);
-            return ret;
+            return ocx.FileGetCurrentPID(nStream);
         }
         
 
         public virtual System.String FileGetProjectXML()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileGetProjectXML", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.FileGetProjectXML();
-            return ret;
+            return ocx.FileGetProjectXML();
         }
         
 
         public virtual System.Boolean FileLoadProjectXML(System.String szXML)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileLoadProjectXML", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.FileLoadProjectXML(szXML);
-            return ret;
+            return ocx.FileLoadProjectXML(szXML);
         }
         
 
@@ -661,63 +591,55 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("FileRefresh", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.FileRefresh();
-            return;
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetVideoLength()
+        public virtual System.UInt64 NavigationGetVideoLength()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetVideoLength", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetVideoLength();
-            return ret;
+            return ocx.NavigationGetVideoLength();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetPosition()
+        public virtual System.UInt64 NavigationGetPosition()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetPosition", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetPosition();
-            return ret;
+            return ocx.NavigationGetPosition();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetStartPos()
+        public virtual System.UInt64 NavigationGetStartPos()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetStartPos", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetStartPos();
-            return ret;
+            return ocx.NavigationGetStartPos();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetStartByte()
+        public virtual System.UInt64 NavigationGetStartByte()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetStartByte", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetStartByte();
-            return ret;
+            return ocx.NavigationGetStartByte();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetEndPos()
+        public virtual System.UInt64 NavigationGetEndPos()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetEndPos", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetEndPos();
-            return ret;
+            return ocx.NavigationGetEndPos();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetEndByte()
+        public virtual System.UInt64 NavigationGetEndByte()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetEndByte", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetEndByte();
-            return ret;
+            return ocx.NavigationGetEndByte();
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetVideoBytes()
+        public virtual System.UInt64 NavigationGetVideoBytes()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetVideoBytes", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetVideoBytes();
-            return ret;
+            return ocx.NavigationGetVideoBytes();
         }
         
 
@@ -725,27 +647,24 @@ namespace AxVRDEditOCXLib
         /// Returns the value reported by the control, which callers can use in place of the
         /// requested position.
         /// </summary>
-        public virtual System.UInt64/*UInt64*/ NavigationSetPosition(System.UInt64/*UInt64*/ dsPosition)
+        public virtual System.UInt64 NavigationSetPosition(System.UInt64 dsPosition)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationSetPosition", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationSetPosition(dsPosition);
-            return ret;
+            return ocx.NavigationSetPosition(dsPosition);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationSetStartPos(System.UInt64/*UInt64*/ dsPosition)
+        public virtual System.UInt64 NavigationSetStartPos(System.UInt64 dsPosition)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationSetStartPos", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationSetStartPos(dsPosition);
-            return ret;
+            return ocx.NavigationSetStartPos(dsPosition);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationSetEndPos(System.UInt64/*UInt64*/ dsPosition)
+        public virtual System.UInt64 NavigationSetEndPos(System.UInt64 dsPosition)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationSetEndPos", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationSetEndPos(dsPosition);
-            return ret;
+            return ocx.NavigationSetEndPos(dsPosition);
         }
         
 
@@ -753,35 +672,31 @@ namespace AxVRDEditOCXLib
         /// Returns the control's resulting value after the step. The frame count and the flag go to
         /// the control unchanged.
         /// </summary>
-        public virtual System.UInt64/*UInt64*/ NavigationStepForward(System.UInt32/*UInt32*/ nFrames, System.Boolean bIFrames)
+        public virtual System.UInt64 NavigationStepForward(System.UInt32 nFrames, System.Boolean bIFrames)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationStepForward", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationStepForward(nFrames, bIFrames);
-            return ret;
+            return ocx.NavigationStepForward(nFrames, bIFrames);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationStepBackward(System.UInt32/*UInt32*/ nFrames, System.Boolean bIFrames)
+        public virtual System.UInt64 NavigationStepBackward(System.UInt32 nFrames, System.Boolean bIFrames)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationStepBackward", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationStepBackward(nFrames, bIFrames);
-            return ret;
+            return ocx.NavigationStepBackward(nFrames, bIFrames);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationJumpForward(System.UInt32/*UInt32*/ nSeconds)
+        public virtual System.UInt64 NavigationJumpForward(System.UInt32 nSeconds)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationJumpForward", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationJumpForward(nSeconds);
-            return ret;
+            return ocx.NavigationJumpForward(nSeconds);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationJumpBackward(System.UInt32/*UInt32*/ nSeconds)
+        public virtual System.UInt64 NavigationJumpBackward(System.UInt32 nSeconds)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationJumpBackward", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationJumpBackward(nSeconds);
-            return ret;
+            return ocx.NavigationJumpBackward(nSeconds);
         }
         
 
@@ -789,7 +704,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationPlayVideo", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.NavigationPlayVideo();
-            return;
         }
         
 
@@ -797,39 +711,34 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationPauseVideo", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.NavigationPauseVideo();
-            return;
         }
         
 
         public virtual System.Boolean NavigationIsVideoPlaying()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationIsVideoPlaying", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.NavigationIsVideoPlaying();
-            return ret;
+            return ocx.NavigationIsVideoPlaying();
         }
         
 
         public virtual System.Boolean NavigationIsVideoLoaded()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationIsVideoLoaded", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.NavigationIsVideoLoaded();
-            return ret;
+            return ocx.NavigationIsVideoLoaded();
         }
         
 
-        public virtual System.UInt16/*UInt16*/ NavigationGetCurrentFrameType()
+        public virtual System.UInt16 NavigationGetCurrentFrameType()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetCurrentFrameType", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.NavigationGetCurrentFrameType();
-            return ret;
+            return ocx.NavigationGetCurrentFrameType();
         }
         
 
         public virtual System.Int32 NavigationGetCurrentFrameBitmap()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetCurrentFrameBitmap", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Int32 ret = (System.Int32)ocx.NavigationGetCurrentFrameBitmap();
-            return ret;
+            return ocx.NavigationGetCurrentFrameBitmap();
         }
         
 
@@ -837,11 +746,10 @@ namespace AxVRDEditOCXLib
         /// The device context is passed as an Int32 handle. This wrapper does not own or release
         /// it.
         /// </summary>
-        public virtual void NavigationSetOverlayBitmap(System.Int32 hDC, System.UInt32/*UInt32*/ iWidth, System.UInt32/*UInt32*/ iHeight, System.String szTransColor, System.Single fAlpha)
+        public virtual void NavigationSetOverlayBitmap(System.Int32 hDC, System.UInt32 iWidth, System.UInt32 iHeight, System.String szTransColor, System.Single fAlpha)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationSetOverlayBitmap", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.NavigationSetOverlayBitmap(hDC, iWidth, iHeight, szTransColor, fAlpha);
-            return;
         }
         
 
@@ -849,15 +757,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationAdjustOverlayBitmapTransparency", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.NavigationAdjustOverlayBitmapTransparency(fAlpha);
-            return;
         }
         
 
-        public virtual System.UInt64/*UInt64*/ NavigationGetFrameLength()
+        public virtual System.UInt64 NavigationGetFrameLength()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetFrameLength", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.NavigationGetFrameLength();
-            return ret;
+            return ocx.NavigationGetFrameLength();
         }
         
 
@@ -865,50 +771,44 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationCaptureFrame", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.NavigationCaptureFrame(szFilename);
-            return;
         }
         
 
         /// <summary>
         /// The handle is an Int32 here, but a UInt32 in the Output methods.
         /// </summary>
-        public virtual System.UInt32/*UInt32*/ NavigationGetCurrentFrameYUV(System.Int32 hOutputStruct)
+        public virtual System.UInt32 NavigationGetCurrentFrameYUV(System.Int32 hOutputStruct)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetCurrentFrameYUV", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.NavigationGetCurrentFrameYUV(hOutputStruct);
-            return ret;
+            return ocx.NavigationGetCurrentFrameYUV(hOutputStruct);
         }
         
 
-        public virtual System.UInt32/*UInt32*/ NavigationGetCurrentFrameVANC(System.Int32 hOutputStruct)
+        public virtual System.UInt32 NavigationGetCurrentFrameVANC(System.Int32 hOutputStruct)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetCurrentFrameVANC", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.NavigationGetCurrentFrameVANC(hOutputStruct);
-            return ret;
+            return ocx.NavigationGetCurrentFrameVANC(hOutputStruct);
         }
         
 
-        public virtual System.UInt32/*UInt32*/ NavigationGetVancAFD()
+        public virtual System.UInt32 NavigationGetVancAFD()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetVancAFD", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.NavigationGetVancAFD();
-            return ret;
+            return ocx.NavigationGetVancAFD();
         }
         
 
-        public virtual System.UInt32/*UInt32*/ NavigationGetVancCaptionCount()
+        public virtual System.UInt32 NavigationGetVancCaptionCount()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("NavigationGetVancCaptionCount", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt32/*UInt32*/ ret = (System.UInt32/*UInt32*/)ocx.NavigationGetVancCaptionCount();
-            return ret;
+            return ocx.NavigationGetVancCaptionCount();
         }
         
 
-        public virtual System.UInt16/*UInt16*/ CutListGetCount()
+        public virtual System.UInt16 CutListGetCount()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListGetCount", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.CutListGetCount();
-            return ret;
+            return ocx.CutListGetCount();
         }
         
 
@@ -916,11 +816,10 @@ namespace AxVRDEditOCXLib
         /// Start and end values and byte offsets are passed through. Overlap handling is decided by
         /// the control according to the flag.
         /// </summary>
-        public virtual System.Boolean CutListAddCut(System.UInt64/*UInt64*/ dsCutStart, System.UInt64/*UInt64*/ dsCutEnd, System.UInt64/*UInt64*/ llCutStartByte, System.UInt64/*UInt64*/ llCutEndByte, System.Boolean bAutoReplaceOverlap)
+        public virtual System.Boolean CutListAddCut(System.UInt64 dsCutStart, System.UInt64 dsCutEnd, System.UInt64 llCutStartByte, System.UInt64 llCutEndByte, System.Boolean bAutoReplaceOverlap)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListAddCut", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.CutListAddCut(dsCutStart, dsCutEnd, llCutStartByte, llCutEndByte, bAutoReplaceOverlap);
-            return ret;
+            return ocx.CutListAddCut(dsCutStart, dsCutEnd, llCutStartByte, llCutEndByte, bAutoReplaceOverlap);
         }
         
 
@@ -928,11 +827,10 @@ namespace AxVRDEditOCXLib
         /// The index is forwarded without a bounds check against CutListGetCount. Out-of-range
         /// handling is left to the control.
         /// </summary>
-        public virtual System.Boolean CutListRemoveCut(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.Boolean CutListRemoveCut(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListRemoveCut", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.CutListRemoveCut(iIndex);
-            return ret;
+            return ocx.CutListRemoveCut(iIndex);
         }
         
 
@@ -940,160 +838,141 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListInvertCuts", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.CutListInvertCuts();
-            return;
         }
         
 
         /// <summary>
         /// The index is not checked here. Valid indexes follow from CutListGetCount.
         /// </summary>
-        public virtual System.UInt64/*UInt64*/ CutListGetCutStart(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.UInt64 CutListGetCutStart(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListGetCutStart", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.CutListGetCutStart(iIndex);
-            return ret;
+            return ocx.CutListGetCutStart(iIndex);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ CutListGetCutStartByte(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.UInt64 CutListGetCutStartByte(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListGetCutStartByte", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.CutListGetCutStartByte(iIndex);
-            return ret;
+            return ocx.CutListGetCutStartByte(iIndex);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ CutListGetCutEnd(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.UInt64 CutListGetCutEnd(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListGetCutEnd", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.CutListGetCutEnd(iIndex);
-            return ret;
+            return ocx.CutListGetCutEnd(iIndex);
         }
         
 
-        public virtual System.UInt64/*UInt64*/ CutListGetCutEndByte(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.UInt64 CutListGetCutEndByte(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListGetCutEndByte", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt64/*UInt64*/ ret = (System.UInt64/*UInt64*/)ocx.CutListGetCutEndByte(iIndex);
-            return ret;
+            return ocx.CutListGetCutEndByte(iIndex);
         }
         
 
-        public virtual void CutListSetCutName(System.UInt16/*UInt16*/ iIndex, System.String szCutname)
+        public virtual void CutListSetCutName(System.UInt16 iIndex, System.String szCutname)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListSetCutName", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.CutListSetCutName(iIndex, szCutname);
-            return;
         }
         
 
-        public virtual System.String CutListGetCutName(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.String CutListGetCutName(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListGetCutName", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.CutListGetCutName(iIndex);
-            return ret;
+            return ocx.CutListGetCutName(iIndex);
         }
         
 
-        public virtual System.Boolean CutListHighlightAndSeekToCut(System.UInt16/*UInt16*/ iIndex, System.Boolean bSeekToEnd)
+        public virtual System.Boolean CutListHighlightAndSeekToCut(System.UInt16 iIndex, System.Boolean bSeekToEnd)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("CutListHighlightAndSeekToCut", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.CutListHighlightAndSeekToCut(iIndex, bSeekToEnd);
-            return ret;
+            return ocx.CutListHighlightAndSeekToCut(iIndex, bSeekToEnd);
         }
         
 
-        public virtual System.UInt16/*UInt16*/ JoinerListGetCount()
+        public virtual System.UInt16 JoinerListGetCount()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("JoinerListGetCount", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.JoinerListGetCount();
-            return ret;
+            return ocx.JoinerListGetCount();
         }
         
 
         public virtual System.Boolean JoinerListAddCurrentProject()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("JoinerListAddCurrentProject", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.JoinerListAddCurrentProject();
-            return ret;
+            return ocx.JoinerListAddCurrentProject();
         }
         
 
         /// <summary>
         /// The index is not checked against JoinerListGetCount before forwarding.
         /// </summary>
-        public virtual System.Boolean JoinerListRemoveProject(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.Boolean JoinerListRemoveProject(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("JoinerListRemoveProject", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.JoinerListRemoveProject(iIndex);
-            return ret;
+            return ocx.JoinerListRemoveProject(iIndex);
         }
         
 
         public virtual System.Boolean JoinerListSaveAs(System.String szFilename, System.String szProfileXML)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("JoinerListSaveAs", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.JoinerListSaveAs(szFilename, szProfileXML);
-            return ret;
+            return ocx.JoinerListSaveAs(szFilename, szProfileXML);
         }
         
 
         public virtual System.String JoinerListGetXML()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("JoinerListGetXML", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.JoinerListGetXML();
-            return ret;
+            return ocx.JoinerListGetXML();
         }
         
 
         public virtual System.Boolean JoinerListLoadXML(System.String szXML)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("JoinerListLoadXML", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.JoinerListLoadXML(szXML);
-            return ret;
+            return ocx.JoinerListLoadXML(szXML);
         }
         
 
-        public virtual System.UInt16/*UInt16*/ ProfilesGetCount()
+        public virtual System.UInt16 ProfilesGetCount()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("ProfilesGetCount", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.UInt16/*UInt16*/ ret = (System.UInt16/*UInt16*/)ocx.ProfilesGetCount();
-            return ret;
+            return ocx.ProfilesGetCount();
         }
         
 
         /// <summary>
         /// The index is not checked against ProfilesGetCount before forwarding.
         /// </summary>
-        public virtual System.String ProfilesGetProfileName(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.String ProfilesGetProfileName(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("ProfilesGetProfileName", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.ProfilesGetProfileName(iIndex);
-            return ret;
+            return ocx.ProfilesGetProfileName(iIndex);
         }
         
 
-        public virtual System.String ProfilesGetProfileXML(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.String ProfilesGetProfileXML(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("ProfilesGetProfileXML", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.ProfilesGetProfileXML(iIndex);
-            return ret;
+            return ocx.ProfilesGetProfileXML(iIndex);
         }
         
 
-        public virtual System.Boolean ProfilesIsProfileEnabled(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.Boolean ProfilesIsProfileEnabled(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("ProfilesIsProfileEnabled", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.ProfilesIsProfileEnabled(iIndex);
-            return ret;
+            return ocx.ProfilesIsProfileEnabled(iIndex);
         }
         
 
-        public virtual System.String ProfilesGetProfileExtension(System.UInt16/*UInt16*/ iIndex)
+        public virtual System.String ProfilesGetProfileExtension(System.UInt16 iIndex)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("ProfilesGetProfileExtension", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.String ret =  (System.String)ocx.ProfilesGetProfileExtension(iIndex);
-            return ret;
+            return ocx.ProfilesGetProfileExtension(iIndex);
         }
         
 
@@ -1101,26 +980,23 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("ProfilesRefreshProfileList", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.ProfilesRefreshProfileList();
-            return;
         }
         
 
-        public virtual void UISetDialogMode(System.UInt16/*UInt16*/ nDlgMode)
+        public virtual void UISetDialogMode(System.UInt16 nDlgMode)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UISetDialogMode", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UISetDialogMode(nDlgMode);
-            return;
         }
         
 
         /// <summary>
         /// Colour components are UInt16 and are forwarded with no clamping in this wrapper.
         /// </summary>
-        public virtual void UISetBackgroundColor(System.UInt16/*UInt16*/ nRed, System.UInt16/*UInt16*/ nGreen, System.UInt16/*UInt16*/ nBlue, System.Boolean bUseGradient)
+        public virtual void UISetBackgroundColor(System.UInt16 nRed, System.UInt16 nGreen, System.UInt16 nBlue, System.Boolean bUseGradient)
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UISetBackgroundColor", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UISetBackgroundColor(nRed, nGreen, nBlue, bUseGradient);
-            return;
         }
         
 
@@ -1128,7 +1004,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowFileOpenDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowFileOpenDialog();
-            return;
         }
         
 
@@ -1136,7 +1011,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowFileOpenProjectDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowFileOpenProjectDialog();
-            return;
         }
         
 
@@ -1144,7 +1018,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowFileSaveAsDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowFileSaveAsDialog();
-            return;
         }
         
 
@@ -1152,7 +1025,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowFileSaveProjectAsDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowFileSaveProjectAsDialog();
-            return;
         }
         
 
@@ -1160,7 +1032,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowGotoTimecodeDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowGotoTimecodeDialog();
-            return;
         }
         
 
@@ -1168,7 +1039,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowJoinerDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowJoinerDialog();
-            return;
         }
         
 
@@ -1176,7 +1046,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowJoinerSaveAsDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowJoinerSaveAsDialog();
-            return;
         }
         
 
@@ -1184,7 +1053,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowSelectStreamDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowSelectStreamDialog();
-            return;
         }
         
 
@@ -1192,7 +1060,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowTrimAndCopyDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowTrimAndCopyDialog();
-            return;
         }
         
 
@@ -1200,7 +1067,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowQSFDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowQSFDialog();
-            return;
         }
         
 
@@ -1208,7 +1074,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowProgramInfoDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowProgramInfoDialog();
-            return;
         }
         
 
@@ -1216,7 +1081,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowOptionsDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowOptionsDialog();
-            return;
         }
         
 
@@ -1224,15 +1088,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIToggleOnScreenInfo", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIToggleOnScreenInfo();
-            return;
         }
         
 
         public virtual System.Boolean UIIsOnScreenInfoActive()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIIsOnScreenInfoActive", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.UIIsOnScreenInfoActive();
-            return ret;
+            return ocx.UIIsOnScreenInfoActive();
         }
         
 
@@ -1240,7 +1102,6 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIShowChangeDisplayPropsDialog", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIShowChangeDisplayPropsDialog();
-            return;
         }
         
 
@@ -1248,15 +1109,13 @@ namespace AxVRDEditOCXLib
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIToggleThumbnails", AxHost.ActiveXInvokeKind.MethodInvoke);
             ocx.UIToggleThumbnails();
-            return;
         }
         
 
         public virtual System.Boolean UIIsThumbNailsActive()
         {
             if (ocx == null) throw new AxHost.InvalidActiveXStateException("UIIsThumbNailsActive", AxHost.ActiveXInvokeKind.MethodInvoke);
-            System.Boolean ret = (System.Boolean)ocx.UIIsThumbNailsActive();
-            return ret;
+            return ocx.UIIsThumbNailsActive();
         }
         /// <summary>
         /// AxHost calls this after the control is created, so it can subscribe to the control's

@@ -1,8 +1,5 @@
 using System;
-using System.Drawing.Design;
 using System.Runtime.InteropServices;
-using System.Security.Permissions;
-using System.Windows.Forms;
 
 namespace AxVRDEditOCXLib
 {
@@ -18,9 +15,7 @@ namespace AxVRDEditOCXLib
 		/// </summary>
 		private AxVRDEditOCX parent;
 
-		public 
-
-    AxVRDEditOCXEventMulticaster(AxVRDEditOCX parent)
+		public AxVRDEditOCXEventMulticaster(AxVRDEditOCX parent)
 		{
 			this.parent = parent;
 		}
