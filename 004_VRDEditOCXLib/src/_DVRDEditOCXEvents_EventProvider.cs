@@ -28,29 +28,11 @@ namespace VRDEditOCXLib {
         /// sink list.
         /// </summary>
         private void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tmpConnectionPoint = null;
-            // These bytes form the interface ID of the control's event source interface.
-            // FindConnectionPoint looks up exactly that interface, and a failed lookup comes back
-            // as an exception from the interop call, leaving both fields null.
-            System.Guid tmpGuid = new System.Guid(new byte[] {
-                        140,
-                        205,
-                        228,
-                        248,
-                        176,
-                        240,
-                        241,
-                        74,
-                        190,
-                        123,
-                        176,
-                        88,
-                        193,
-                        113,
-                        54,
-                        182});
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmpConnectionPoint);
-            m_ConnectionPoint = tmpConnectionPoint;
+            // The control's event source interface. FindConnectionPoint looks up exactly that
+            // interface, and a failed lookup comes back as an exception from the interop call,
+            // leaving both fields null.
+            System.Guid iid = typeof(_DVRDEditOCXEvents).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid, out m_ConnectionPoint);
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
@@ -72,11 +54,9 @@ namespace VRDEditOCXLib {
                 // Each subscription gets its own sink and its own Advise connection, so one
                 // handler maps to exactly one cookie.
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
                 // Advise runs before the sink is stored, so if it throws the list is unchanged.
                 // The cookie is the only handle Unadvise accepts later, so it is kept on the sink.
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_VideoPositionChangedDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }
@@ -139,9 +119,7 @@ namespace VRDEditOCXLib {
                     Init();
                 }
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_VideoStateChangedDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }
@@ -194,9 +172,7 @@ namespace VRDEditOCXLib {
                     Init();
                 }
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_OutputStatusUpdateDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }
@@ -249,9 +225,7 @@ namespace VRDEditOCXLib {
                     Init();
                 }
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_OutputCompleteDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }
@@ -304,9 +278,7 @@ namespace VRDEditOCXLib {
                     Init();
                 }
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_VideoPositionChangedPreciseDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }
@@ -359,9 +331,7 @@ namespace VRDEditOCXLib {
                     Init();
                 }
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_ControlPositionChangedDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }
@@ -414,9 +384,7 @@ namespace VRDEditOCXLib {
                     Init();
                 }
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_DragAndDropFilesDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }
@@ -469,9 +437,7 @@ namespace VRDEditOCXLib {
                     Init();
                 }
                 _DVRDEditOCXEvents_SinkHelper oSink = new _DVRDEditOCXEvents_SinkHelper();
-                int dwCookie = 0;
-                m_ConnectionPoint.Advise(oSink, out dwCookie);
-                oSink.m_dwCookie = dwCookie;
+                m_ConnectionPoint.Advise(oSink, out oSink.m_dwCookie);
                 oSink.m_AudioMeterDataDelegate = value;
                 m_aEventSinkHelpers.Add(oSink);
             }

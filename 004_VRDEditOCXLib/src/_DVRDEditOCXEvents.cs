@@ -1,7 +1,5 @@
 namespace VRDEditOCXLib
 {
-    using System;
-    using System.Runtime;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
     

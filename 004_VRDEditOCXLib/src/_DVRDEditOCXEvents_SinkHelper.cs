@@ -35,41 +35,37 @@ namespace VRDEditOCXLib
 		/// Fires for both position events. If the precise variant is also subscribed, one change
 		/// may arrive twice.
 		/// </summary>
-		public void VideoPositionChanged(ulong position)
+		public void VideoPositionChanged(ulong dsNewPosition)
 		{
 			if (this.m_VideoPositionChangedDelegate != null)
-				this.m_VideoPositionChangedDelegate.Invoke(position);
+				this.m_VideoPositionChangedDelegate.Invoke(dsNewPosition);
 		}
 
 		/// <summary>
 		/// Only a bool is passed, so the handler learns the new state but not the one it replaced.
 		/// </summary>
-		public void VideoStateChanged(bool state)
+		public void VideoStateChanged(bool bIsVideoPlaying)
 		{
 			if (this.m_VideoStateChangedDelegate != null)
-				this.m_VideoStateChangedDelegate.Invoke(state);
+				this.m_VideoStateChangedDelegate.Invoke(bIsVideoPlaying);
 		}
 
-		/// <summary>
-		/// Time components arrive already split. For example 1, 2, 3, 400 means 1:02:03.400
-		/// elapsed.
-		/// </summary>
-		public void OutputStatusUpdate(ushort percent, uint frameCount, ushort hours, ushort minutes, ushort seconds, ushort milliseconds)
+		public void OutputStatusUpdate(ushort iPercent, uint iSecondsRemaining, ushort iSceneNum, ushort iTotalScenes, ushort iFileNum, ushort iTotalFiles)
 		{
 			if (this.m_OutputStatusUpdateDelegate != null)
-				this.m_OutputStatusUpdateDelegate.Invoke(percent, frameCount, hours, minutes, seconds, milliseconds);
+				this.m_OutputStatusUpdateDelegate.Invoke(iPercent, iSecondsRemaining, iSceneNum, iTotalScenes, iFileNum, iTotalFiles);
 		}
 
-		public void OutputComplete(string outputFile, bool success)
+		public void OutputComplete(string szOutputInfoXML, bool bAborted)
 		{
 			if (this.m_OutputCompleteDelegate != null)
-				this.m_OutputCompleteDelegate.Invoke(outputFile, success);
+				this.m_OutputCompleteDelegate.Invoke(szOutputInfoXML, bAborted);
 		}
 
-		public void VideoPositionChangedPrecise(ulong position)
+		public void VideoPositionChangedPrecise(ulong dsNewPosition)
 		{
 			if (this.m_VideoPositionChangedPreciseDelegate != null)
-				this.m_VideoPositionChangedPreciseDelegate.Invoke(position);
+				this.m_VideoPositionChangedPreciseDelegate.Invoke(dsNewPosition);
 		}
 
 		public void ControlPositionChanged()
@@ -81,16 +77,16 @@ namespace VRDEditOCXLib
 		/// <summary>
 		/// All dropped paths come in a single string, and the handler must split it itself.
 		/// </summary>
-		public void DragAndDropFiles(string files)
+		public void DragAndDropFiles(string szFileList)
 		{
 			if (this.m_DragAndDropFilesDelegate != null)
-				this.m_DragAndDropFilesDelegate.Invoke(files);
+				this.m_DragAndDropFilesDelegate.Invoke(szFileList);
 		}
 
-		public void AudioMeterData(uint channel, uint channelCount, float level, float peak, ulong timestamp)
+		public void AudioMeterData(uint iStreamIndex, uint iChannelIndex, float fLeveDB, float fPeakDB, ulong framePTS)
 		{
 			if (this.m_AudioMeterDataDelegate != null)
-				this.m_AudioMeterDataDelegate.Invoke(channel, channelCount, level, peak, timestamp);
+				this.m_AudioMeterDataDelegate.Invoke(iStreamIndex, iChannelIndex, fLeveDB, fPeakDB, framePTS);
 		}
 
 		internal _DVRDEditOCXEvents_SinkHelper()
