@@ -54,7 +54,7 @@ Public Class FormFileRX
         updateSize()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearLog.Click
+    Private Sub btnClearLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearLog.Click
         Me.txtboxLogs.Text = ""
     End Sub
 
@@ -237,7 +237,7 @@ Public Class FormFileRX
         percentProgress = e.iPercent
     End Sub
 
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles btnOptions.Click
+    Private Sub btnOptions_Click(sender As System.Object, e As System.EventArgs) Handles btnOptions.Click
         DialogOptions.ShowDialog()
     End Sub
 
@@ -323,9 +323,7 @@ Public Class FormFileRX
                 Me.AxVRDEditOCX1.JoinerListRemoveProject(0)
             End While
             Threading.Thread.Sleep(2000)
-            Dim iCount As Integer
             Dim iReturn As Integer = 0
-            iCount = 1
 
             'If folder is detected correctly, Look for DVD main video files
             dirArray = Directory.GetFiles(oriFolderName & "\VIDEO_TS", "VTS_01_*")
@@ -511,11 +509,9 @@ Public Class FormFileRX
     End Sub
 
     Public Sub ContinueFolderProcess()
-        Dim iCount As Integer
         Dim iReturn As Integer = -1
         Dim dirArray As String()
         Dim iTotal As Integer = 0
-        iCount = 1
         Dim dvdFolder As String = Me.currentFile
         ' Each completed output moves on to the next title set. Example: after Movie_01 finishes,
         ' index 2 looks for VTS_02_* and writes Movie_02. This repeats until a title set starts no
@@ -653,7 +649,7 @@ TryCATCH:
         moveProcessedFolder(iTry + 1)
     End Sub
 
-    Private Sub btnBacktoSgmR_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenSgmR.Click
+    Private Sub btnOpenSgmR_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenSgmR.Click
         segRLocation = Application.StartupPath
         If File.Exists(segRLocation & "\SegmentR PRO.exe") Then
             System.Diagnostics.Process.Start(Path.Combine(segRLocation, "SegmentR PRO.exe"))
