@@ -290,7 +290,7 @@ Public Class IconListControl
             Dim alItem As ArrayList
             Dim alItems As New ArrayList
             For Each alItem In m_alRwItems
-                If CInt(alItem(2)) And 16 Then
+                If CInt(alItem(IL_ITEM_FLAGS)) And ITEM_FLAG_SELECT Then
                     alItems.Add(alItem)
                 End If
             Next
@@ -606,23 +606,23 @@ Public Class IconListControl
 
     Public Sub ScrollUp()
         If CBool(m_bRwScrollEnabled) Then
-            ClickScrollArea = 1
+            ClickScrollArea = ScrollArea.UpArrow
             ScrollButtonIncrement(-1)
             ' ScrollButtonIncrement re-enables the repeat timer. Stopping it and clearing the
             ' click state makes this a single step rather than the start of an auto-repeat.
             tmrRepeat.Enabled = False
-            ClickMode = 0
-            ClickScrollArea = 0            
+            ClickMode = cmNone
+            ClickScrollArea = ScrollArea.None            
         End If
     End Sub
 
     Public Sub ScrollDown()
         If CBool(m_bRwScrollEnabled) Then
-            ClickScrollArea = 7
+            ClickScrollArea = ScrollArea.DownArrow
             ScrollButtonIncrement(-1)
             tmrRepeat.Enabled = False
-            ClickMode = 0
-            ClickScrollArea = 0
+            ClickMode = cmNone
+            ClickScrollArea = ScrollArea.None
         End If
     End Sub
 
@@ -633,7 +633,7 @@ Public Class IconListControl
         If m_alRwItems.Count > 0 Then
             For index = 0 To m_alRwItems.Count - 1
                 alRwItem = m_alRwItems(index)
-                If StrComp(CStr(alRwItem(7)), sPath, CompareMethod.Text) = 0 Then
+                If StrComp(CStr(alRwItem(IL_ITEM_FILENAME)), sPath, CompareMethod.Text) = 0 Then
                     iItem = index
                     Exit For
                 End If
@@ -668,8 +668,8 @@ Public Class IconListControl
     Public Sub DeselectItems()
         Dim alRwItem As ArrayList
         For Each alRwItem In m_alRwItems
-            If CInt(alRwItem(2)) And 16 Then
-                alRwItem(2) = CInt(alRwItem(2)) And Not 16
+            If CInt(alRwItem(IL_ITEM_FLAGS)) And ITEM_FLAG_SELECT Then
+                alRwItem(IL_ITEM_FLAGS) = CInt(alRwItem(IL_ITEM_FLAGS)) And Not ITEM_FLAG_SELECT
             End If
         Next
         Invalidate()
@@ -713,7 +713,7 @@ Public Class IconListControl
         Dim alRwItem As ArrayList
         Dim alRwItems As New ArrayList
         For Each alRwItem In m_alRwItems
-            If CInt(alRwItem(2)) And 16 Then
+            If CInt(alRwItem(IL_ITEM_FLAGS)) And ITEM_FLAG_SELECT Then
                 alRwItems.Add(alRwItem)
             End If
         Next
@@ -726,7 +726,7 @@ Public Class IconListControl
             Dim index As Integer
             For index = 0 To m_alRwItems.Count - 1
                 Dim alRwItem As ArrayList = m_alRwItems(index)
-                If CInt(alRwItem(2)) And 16 Then
+                If CInt(alRwItem(IL_ITEM_FLAGS)) And ITEM_FLAG_SELECT Then
                     list.Add(index)
                 End If
             Next
@@ -738,7 +738,7 @@ Public Class IconListControl
         Dim alRwItem As ArrayList
         Dim count As Integer = 0
         For Each alRwItem In m_alRwItems
-            If CInt(alRwItem(2)) And 16 Then
+            If CInt(alRwItem(IL_ITEM_FLAGS)) And ITEM_FLAG_SELECT Then
                 count = count + 1
             End If
         Next
@@ -840,7 +840,7 @@ Public Class IconListControl
         Dim iAutoState As Integer = 0
         If iItem >= 0 Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
-            iAutoState = alRwItem(0)
+            iAutoState = alRwItem(IL_ITEM_AUTOSTATE)
         End If
         Return iAutoState
     End Function
@@ -853,10 +853,10 @@ Public Class IconListControl
     ''' when scrolling is off or the index is out of range.
     ''' </summary>
     Public Function EnsureVisible(ByVal targetItem As Integer, Optional ByVal iJustify As Integer = 0) As Boolean
-        Dim lViewHeight As Integer, lHeaderHeight As Integer
+        Dim lHeaderHeight As Integer
         Dim lTextSize As Integer, lIconSize As Integer
         Dim iX As Integer, iY As Integer
-        Dim lTopY As Integer, lBotY As Integer
+        Dim lTopY As Integer
         Dim lAdj1 As Integer, lAdj2 As Integer
         Dim lScrollValue As Integer
         Dim result As Boolean = False
@@ -927,7 +927,7 @@ Public Class IconListControl
         Dim iDisplayStatus As Integer = 0
         If iItem >= 0 And iItem < m_alRwItems.Count Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
-            iDisplayStatus = CInt(alRwItem(1))
+            iDisplayStatus = CInt(alRwItem(IL_ITEM_DISPLAYSTATUS))
         End If
         Return iDisplayStatus
     End Function
@@ -936,7 +936,7 @@ Public Class IconListControl
         Dim iFlags As Integer = 0
         If iItem >= 0 And iItem < m_alRwItems.Count Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
-            iFlags = alRwItem(2)
+            iFlags = alRwItem(IL_ITEM_FLAGS)
         End If
         Return iFlags
     End Function
@@ -949,28 +949,28 @@ Public Class IconListControl
     Public Sub SetItemStatus(ByVal iItem As Integer, ByVal iStatus As Integer)
         If iItem >= 0 And iItem < m_alRwItems.Count Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
-            Dim sPath As String = CStr(alRwItem(7))
-            Dim iFlags As Integer = CInt(alRwItem(2))
-            Dim iType As Integer = CInt(alRwItem(3))
+            Dim sPath As String = CStr(alRwItem(IL_ITEM_FILENAME))
+            Dim iFlags As Integer = CInt(alRwItem(IL_ITEM_FLAGS))
+            Dim iType As Integer = CInt(alRwItem(IL_ITEM_TYPE))
             If m_bRwNoMedia Then
                 'do nothing
-            ElseIf CBool(CInt(alRwItem(2)) And 256) Then
+            ElseIf CBool(CInt(alRwItem(IL_ITEM_FLAGS)) And ITEM_FLAG_FOLDER) Then
                 'do nothing
             Else
-                If iType = 3 Or iType = 4 Then
+                If iType = ITEM_TYPE_INPUT Or iType = ITEM_TYPE_EMPTY Then
                     'do nothing
                 ElseIf Not IO.File.Exists(sPath) Then
-                    iFlags = iFlags Or 32
+                    iFlags = iFlags Or ITEM_FLAG_ERROR
                 ElseIf Not IsMediaFileValid(sPath) Then
-                    iFlags = iFlags Or 32
+                    iFlags = iFlags Or ITEM_FLAG_ERROR
                 End If
             End If
-            If iStatus = 3 And CBool(CInt(alRwItem(2)) And 32) And CStr(alRwItem(29)) = "BUSY" Then
-                iFlags = iFlags And Not 32
-                alRwItem(29) = ""
+            If iStatus = DISPLAY_STATUS_DONE And CBool(CInt(alRwItem(IL_ITEM_FLAGS)) And ITEM_FLAG_ERROR) And CStr(alRwItem(IL_ITEM_NOTE)) = ITEM_NOTE_BUSY Then
+                iFlags = iFlags And Not ITEM_FLAG_ERROR
+                alRwItem(IL_ITEM_NOTE) = ""
             End If
-            alRwItem(1) = iStatus
-            alRwItem(2) = iFlags
+            alRwItem(IL_ITEM_DISPLAYSTATUS) = iStatus
+            alRwItem(IL_ITEM_FLAGS) = iFlags
             Invalidate()
         End If
     End Sub
@@ -979,7 +979,7 @@ Public Class IconListControl
         Dim bFlag As Boolean = False
         If iItem >= 0 And iItem < m_alRwItems.Count Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
-            bFlag = CBool(CInt(alRwItem(2)) And iFlag)
+            bFlag = CBool(CInt(alRwItem(IL_ITEM_FLAGS)) And iFlag)
         End If
         Return bFlag
     End Function
@@ -988,9 +988,9 @@ Public Class IconListControl
         If iItem >= 0 And iItem < m_alRwItems.Count Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
             If CBool(bValue) Then
-                alRwItem(2) = iFlag Or CInt(alRwItem(2))
+                alRwItem(IL_ITEM_FLAGS) = iFlag Or CInt(alRwItem(IL_ITEM_FLAGS))
             Else
-                alRwItem(2) = CInt(alRwItem(2)) And Not iFlag
+                alRwItem(IL_ITEM_FLAGS) = CInt(alRwItem(IL_ITEM_FLAGS)) And Not iFlag
             End If
             Invalidate()
         End If
@@ -1000,7 +1000,7 @@ Public Class IconListControl
         Dim bSelect As Boolean = False
         If iItem >= 0 And iItem < m_alRwItems.Count Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
-            bSelect = CBool(CInt(alRwItem(2)) And 16)
+            bSelect = CBool(CInt(alRwItem(IL_ITEM_FLAGS)) And ITEM_FLAG_SELECT)
         End If
         Return bSelect
     End Function
@@ -1009,9 +1009,9 @@ Public Class IconListControl
         If iItem >= 0 And iItem < m_alRwItems.Count Then
             Dim alRwItem As ArrayList = m_alRwItems(iItem)
             If CBool(bSelect) Then
-                alRwItem(2) = CInt(alRwItem(2)) Or 16
+                alRwItem(IL_ITEM_FLAGS) = CInt(alRwItem(IL_ITEM_FLAGS)) Or ITEM_FLAG_SELECT
             Else
-                alRwItem(2) = CInt(alRwItem(2)) And Not 16
+                alRwItem(IL_ITEM_FLAGS) = CInt(alRwItem(IL_ITEM_FLAGS)) And Not ITEM_FLAG_SELECT
             End If
             Invalidate()
         End If
@@ -1029,13 +1029,13 @@ Public Class IconListControl
                 Return True
             End If
             Dim alItem As ArrayList = m_alRwItems(iItem)
-            Dim lFlags As Integer = alItem(2)
-            If CBool(lFlags And 384) Then
+            Dim lFlags As Integer = alItem(IL_ITEM_FLAGS)
+            If CBool(lFlags And (ITEM_FLAG_HEADER Or ITEM_FLAG_FOLDER)) Then
                 bExists = True
-            ElseIf CInt(alItem(3)) = 4 Then
+            ElseIf CInt(alItem(IL_ITEM_TYPE)) = ITEM_TYPE_EMPTY Then
                 bExists = True
             Else
-                Dim sPath As String = CStr(alItem(7))
+                Dim sPath As String = CStr(alItem(IL_ITEM_FILENAME))
                 bExists = IsMediaFileValid(sPath)
             End If
         End If
@@ -1075,7 +1075,7 @@ Public Class IconListControl
         Dim lHeaderHeight As Integer
         Dim iFirst As Integer, iLast As Integer, iCurrent As Integer
 
-        ClickMode = 1
+        ClickMode = cmSingle
 
         If e.X < Me.Width - IL_SCROLL_SIZE_X Then
             lHeaderHeight = RwHeaderY
@@ -1111,13 +1111,13 @@ Public Class IconListControl
                 ' click on empty space (-1) clears it through SelectItem.
                 Call SelectItem(iMouseItem)
             End If
-            ClickMode = 1
+            ClickMode = cmSingle
             Invalidate()
             ' Raised after the selection has been updated, so handlers see the new selection.
             RaiseEvent MouseDown(Me, e)
 
         ElseIf CBool(m_bRwScrollEnabled) Then
-            ClickMode = 3            
+            ClickMode = cmButton            
             ScrollMouseDown(e)
             RaiseEvent MouseDown(Me, e)
         End If
@@ -1132,27 +1132,27 @@ Public Class IconListControl
     Private Sub ScrollMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         tmrRepeat.Interval = IL_SCROLL_TIME_START
         If e.Y < IL_ARROW_SIZE_Y Then
-            ClickScrollArea = 1
+            ClickScrollArea = ScrollArea.UpArrow
             ScrollButtonIncrement(-1)
         ElseIf e.Y < IL_ARROW_SIZE_Y + m_lRwScrollThumbTop Then
-            ClickScrollArea = 2
+            ClickScrollArea = ScrollArea.UpPage
             ScrollButtonIncrement(-1)
         ElseIf e.Y < IL_ARROW_SIZE_Y + m_lRwScrollThumbTop + m_lRwScrollThumbHeight Then
-            ClickScrollArea = 3
+            ClickScrollArea = ScrollArea.Thumb
             ' Remembers where inside the thumb the press landed, so that dragging keeps that point
             ' under the cursor instead of snapping the thumb's top to it.
             ThumbOffsetY = e.Y - IL_ARROW_SIZE_Y - m_lRwScrollThumbTop
         ElseIf e.Y < Me.Height - IL_ARROW_SIZE_Y Then
-            ClickScrollArea = 6
+            ClickScrollArea = ScrollArea.DownPage
             ScrollButtonIncrement(-1)
         Else
-            ClickScrollArea = 7
+            ClickScrollArea = ScrollArea.DownArrow
             ScrollButtonIncrement(-1)
         End If
     End Sub
 
     Private Sub IconListControl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
-        If ClickMode = 3 And ClickScrollArea = 3 Then
+        If ClickMode = cmButton And ClickScrollArea = ScrollArea.Thumb Then
             ScrollThumbIncrement(e.Y)
         End If
     End Sub
@@ -1160,8 +1160,8 @@ Public Class IconListControl
     Private Sub IconListControl_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         ' Releasing any button ends auto-repeat and thumb dragging.
         tmrRepeat.Enabled = False
-        ClickMode = 0
-        ClickScrollArea = 0
+        ClickMode = cmNone
+        ClickScrollArea = ScrollArea.None
     End Sub
 
     Private Sub IconListControl_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDoubleClick
@@ -1176,7 +1176,7 @@ Public Class IconListControl
         ' Later steps use the shorter loop interval.
         tmrRepeat.Enabled = False
         tmrRepeat.Interval = IL_SCROLL_TIME_LOOP
-        If ClickMode = 3 And ClickScrollArea <> 3 Then
+        If ClickMode = cmButton And ClickScrollArea <> ScrollArea.Thumb Then
             ScrollButtonIncrement()
         End If
     End Sub
@@ -1190,7 +1190,7 @@ Public Class IconListControl
         Dim iScroll As Integer = iScrollArea
         If iScroll = -1 Then iScroll = ClickScrollArea
         Select Case iScroll
-            Case 1
+            Case ScrollArea.UpArrow
                 If m_lRwScrollValue > m_lRwScrollMin Then
                     m_lRwScrollValue = m_lRwScrollValue - GetSmallChange()
                     If m_lRwScrollValue < m_lRwScrollMin Then m_lRwScrollValue = m_lRwScrollMin
@@ -1199,7 +1199,7 @@ Public Class IconListControl
                 Else
                     tmrRepeat.Enabled = False
                 End If
-            Case 2
+            Case ScrollArea.UpPage
                 If m_lRwScrollValue > m_lRwScrollMin Then
                     m_lRwScrollValue = m_lRwScrollValue - GetLargeChange()
                     If m_lRwScrollValue < m_lRwScrollMin Then m_lRwScrollValue = m_lRwScrollMin
@@ -1208,7 +1208,7 @@ Public Class IconListControl
                 Else
                     tmrRepeat.Enabled = False
                 End If
-            Case 6
+            Case ScrollArea.DownPage
                 If m_lRwScrollValue < m_lRwScrollMax Then
                     m_lRwScrollValue = m_lRwScrollValue + GetLargeChange()
                     If m_lRwScrollValue > m_lRwScrollMax Then m_lRwScrollValue = m_lRwScrollMax
@@ -1217,7 +1217,7 @@ Public Class IconListControl
                 Else
                     tmrRepeat.Enabled = False
                 End If
-            Case 7
+            Case ScrollArea.DownArrow
                 If m_lRwScrollValue < m_lRwScrollMax Then
                     m_lRwScrollValue = m_lRwScrollValue + GetSmallChange()
                     If m_lRwScrollValue > m_lRwScrollMax Then m_lRwScrollValue = m_lRwScrollMax
@@ -1369,9 +1369,9 @@ Public Class IconListControl
         index = 0
 
         For Each alItem In m_alRwColumns
-            sHeader = alItem(1)
-            iHeaderSize = alItem(2)
-            iHeaderAlign = alItem(3)
+            sHeader = alItem(IL_COLUMN_DATA_TITLE)
+            iHeaderSize = alItem(IL_COLUMN_DATA_WIDTH)
+            iHeaderAlign = alItem(IL_COLUMN_DATA_ALIGN)
             sf.Alignment = StringAlignment.Near
             sHeaderTruncated = TruncateString(g, sHeader, m_fntTitleSmall, IL_ICON_SIZE_X, True)
             g.DrawString(sHeaderTruncated, m_fntTitleSmall, brushFg, index + IL_HEADER_MARGIN_X, rectHeader.Y + IL_HEADER_MARGIN_Y, sf)
@@ -1437,42 +1437,42 @@ Public Class IconListControl
 
         iFlags = GetItemFlags(itemIndex)
         iDisplayStatus = GetItemDisplayStatus(itemIndex)
-        iType = CInt(listItem(3))
+        iType = CInt(listItem(IL_ITEM_TYPE))
 
-        bIsEvent = (iType = 2)
-        bIsFolder = CBool(iFlags And 256)
-        bIsShowFolder = bIsFolder And (iType = 7 Or iType = 8 Or iType = 9)
-        bIsAutoLoop = (m_iRwListType = 2) And bIsFolder And Not bIsShowFolder
-        bIsAutoTitle = bIsAutoLoop Or (iType = 4 And Not (m_iRwListType = 1))
+        bIsEvent = (iType = ITEM_TYPE_EVENT)
+        bIsFolder = CBool(iFlags And ITEM_FLAG_FOLDER)
+        bIsShowFolder = bIsFolder And (iType = ITEM_TYPE_FOLDER Or iType = ITEM_TYPE_ROS Or iType = ITEM_TYPE_SLIDESHOW)
+        bIsAutoLoop = (m_iRwListType = LIST_TYPE_PLAY) And bIsFolder And Not bIsShowFolder
+        bIsAutoTitle = bIsAutoLoop Or (iType = ITEM_TYPE_EMPTY And Not (m_iRwListType = LIST_TYPE_FILE))
         bIsFile = CBool(iFlags And 32)
-        bIsEventNote = (iType = 4)
+        bIsEventNote = (iType = ITEM_TYPE_EMPTY)
         bIsEmptyFolder = CBool(iFlags And 64)
-        bIsLiveType = (iType = 3)
+        bIsLiveType = (iType = ITEM_TYPE_INPUT)
         bIsTimed = CBool(iFlags And 2048)
         bIsOpenEnded = CBool(iFlags And 4096)
-        bIsLiveInput = bIsLiveType And (iType = 3)
-        bIsRecorder = CBool(iFlags And 262144)
-        bIsRecording = CBool(iFlags And 524288)
+        bIsLiveInput = bIsLiveType And (iType = ITEM_TYPE_INPUT)
+        bIsRecorder = CBool(iFlags And ITEM_FLAG_RECORD)
+        bIsRecording = CBool(iFlags And ITEM_FLAG_RECORDING)
         ' An event counts as locked when flag 8192 is clear.
-        bIsLocked = ((iFlags And 8192) = 0)
-        bIsZone = CBool(iFlags And 2097152)
-        bIsFlowShow = CBool(iFlags And 8388608)
-        bIsFlowSegment = CBool(iFlags And 16777216)
-        alLayers = listItem(19)
+        bIsLocked = ((iFlags And ITEM_FLAG_UNLOCK) = 0)
+        bIsZone = CBool(iFlags And ITEM_FLAG_ZONE)
+        bIsFlowShow = CBool(iFlags And ITEM_FLAG_FLOWSHOW)
+        bIsFlowSegment = CBool(iFlags And ITEM_FLAG_FLOWSEGMENT)
+        alLayers = listItem(IL_ITEM_SEGMENTS)
         bHasLayers = alLayers.Count >= 2
         bOneLayer = alLayers.Count = 1
-        iAudioChannel = CInt(listItem(20))
+        iAudioChannel = CInt(listItem(IL_ITEM_SUBCLIP))
         bIsFiller = Not bIsEvent And CBool(iFlags And 16384)
-        alLayers = listItem(31)
+        alLayers = listItem(IL_ITEM_BUGS)
         bHasBug = alLayers.Count > 0
-        alLayers = listItem(32)
+        alLayers = listItem(IL_ITEM_CRAWLS)
         bHasCrawl = alLayers.Count > 0
-        alLayers = listItem(36)
+        alLayers = listItem(IL_ITEM_SNIPES)
         bHasSnipe = alLayers.Count > 0
 
         ItemToPoint(itemIndex, iItemX, iItemY)
 
-        sPath = CStr(listItem(7))
+        sPath = CStr(listItem(IL_ITEM_FILENAME))
         ' ItemToPoint gives content coordinates. Subtracting the scroll value turns them into
         ' control coordinates, and the header height is added at each draw call.
         iItemY = iItemY - m_lRwScrollValue
@@ -1487,19 +1487,19 @@ Public Class IconListControl
         Dim listScripts As List(Of String)
         Dim iItemSizeX As Integer, iItemSizeY As Integer
         Dim sDur As String, sType As String, sLoc As String, sEvt As String
-        Dim sTimecode As String = CStr(listItem(10))
-        sEvt = CStr(listItem(8))
-        sDur = CStr(listItem(9))
+        Dim sTimecode As String = CStr(listItem(IL_ITEM_PROGRAM))
+        sEvt = CStr(listItem(IL_ITEM_TIME))
+        sDur = CStr(listItem(IL_ITEM_DURATION))
 
         bIsRemote = CBool(iFlags And 1048576)
         bIsSatellite = False
-        If iType = 1 Then
+        If iType = ITEM_TYPE_MEDIA Then
             bIsSatellite = IsRemoteMediaPath(sPath)
         End If
 
         sType = ""
-        sLoc = CStr(listItem(28))
-        bIsUpNext = CBool(iFlags And 2)
+        sLoc = CStr(listItem(IL_ITEM_FORMAT))
+        bIsUpNext = CBool(iFlags And ITEM_FLAG_UPNEXT)
 
         listScripts = New List(Of String)
         iAudioLevel = -1
@@ -1511,17 +1511,17 @@ Public Class IconListControl
         ' indent by ENDCAP_X and type 1 rows shorter than 00:02:03;00 indent by 20 px. In list
         ' type 1, rows with an audio channel of 0 or more indent by 20 px.
         If m_bRwAllowIndent And m_iRwView = 1 Then
-            If m_iRwListType <> 1 Then
+            If m_iRwListType <> LIST_TYPE_FILE Then
                 If CBool(iFlags And 512) Then
                     lOffsetX = ENDCAP_X
-                ElseIf iType = 1 And sDur < "00:02:03;00" Then
+                ElseIf iType = ITEM_TYPE_MEDIA And sDur < STC_SEGMENT_DURATION_MIN Then
                     lOffsetX = 20
                 End If
-            ElseIf m_iRwListType = 1 And iAudioChannel >= 0 Then
+            ElseIf m_iRwListType = LIST_TYPE_FILE And iAudioChannel >= 0 Then
                 lOffsetX = 20
             End If
         ElseIf Not m_bRwAllowIndent Then
-            If m_iRwListType = 1 Then
+            If m_iRwListType = LIST_TYPE_FILE Then
                 lOffsetX = 0
             Else
                 lOffsetX = 0
@@ -1529,7 +1529,7 @@ Public Class IconListControl
         End If
 
         Dim alScripts As ArrayList, alScript As ArrayList
-        If m_iRwListType = 4 Then
+        If m_iRwListType = LIST_TYPE_REC Then
             sTitle = sPath
         Else
             If bIsEvent Then
@@ -1545,32 +1545,32 @@ Public Class IconListControl
                     End If
                 ElseIf bIsEmptyFolder Then
                     sTitle = "AUTO-LOOP FOLDER IS EMPTY"
-                ElseIf iType = 5 And bIsFile Then
+                ElseIf iType = ITEM_TYPE_AUTOLOOP And bIsFile Then
                     ' Durations and thresholds are compared as strings. This orders them by time
                     ' only while both are in the same fixed-width HH:MM:SS;FF form.
                     If sDur > m_sRwOKLong Then
-                        If sTimecode = "<< EVENT LONG - FLOW SHOW >>" Then
-                            sTitle = "<< EVENT LONG - FLOW SHOW >>"
+                        If sTimecode = EVENT_FLOW_NAME Then
+                            sTitle = EVENT_FLOW_NAME
                         Else
-                            sTitle = "<< EVENT LONG >>"
+                            sTitle = EVENT_OVER_NAME
                         End If
                     Else
-                        sTitle = "<< EVENT OK >>"
+                        sTitle = EVENT_OK_NAME
                     End If
                 Else
                     sTitle = sTimecode
                 End If
-            ElseIf iType = 4 Then
+            ElseIf iType = ITEM_TYPE_EMPTY Then
                 If bIsFile And sDur > m_sRwOKLong Then
-                    If sTimecode = "<< EVENT LONG - FLOW SHOW >>" Then
-                        sTitle = "<< EVENT LONG - FLOW SHOW >>"
+                    If sTimecode = EVENT_FLOW_NAME Then
+                        sTitle = EVENT_FLOW_NAME
                     Else
-                        sTitle = "<< EVENT LONG >>"
+                        sTitle = EVENT_OVER_NAME
                     End If
                 ElseIf Not bIsFile And sDur > m_sRwOKShort Then
                     sTitle = "<< EVENT SHORT >>"
                 Else
-                    sTitle = "<< EVENT OK >>"
+                    sTitle = EVENT_OK_NAME
                 End If
             ElseIf bOneLayer Then
                 If sTimecode <> "" Then
@@ -1590,14 +1590,14 @@ Public Class IconListControl
                 sTitle = System.IO.Path.GetFileName(sPath)
             End If
             sType = GetFileFormat(sPath)
-            alScripts = listItem(17)
+            alScripts = listItem(IL_ITEM_SLATES)
             If alScripts.Count > 0 Then
                 alScript = alScripts(0)
-                listScripts = alScript(5)
+                listScripts = alScript(SLATE_ITEM_TEXT)
             Else
                 listScripts = New List(Of String)
             End If
-            iAudioLevel = CInt(listItem(18))
+            iAudioLevel = CInt(listItem(IL_ITEM_GPO))
             If sType = "AVI" Then
                 iBrushFxFg = Brushes.LightSalmon
             End If
@@ -1609,16 +1609,16 @@ Public Class IconListControl
         ' (flag 16). Statuses must be 0 to 3 to stay inside the eight-slot arrays and match the
         ' files 0.bmp to 7.bmp.
         iAuto = iDisplayStatus
-        If CBool(iFlags And 16) Then
+        If CBool(iFlags And ITEM_FLAG_SELECT) Then
             iAuto = iAuto + 4
         End If
 
         If m_iRwView = 1 Then
-            If bIsAutoLoop Or iType = 4 Then
+            If bIsAutoLoop Or iType = ITEM_TYPE_EMPTY Then
                 bmpIcon = m_bmpText(iAuto)
-                If m_iRwListType = 2 And bIsAutoTitle And bIsFile Then
+                If m_iRwListType = LIST_TYPE_PLAY And bIsAutoTitle And bIsFile Then
                     If sDur > m_sRwOKLong Then
-                        If sTimecode = "<< EVENT LONG - FLOW SHOW >>" Then
+                        If sTimecode = EVENT_FLOW_NAME Then
                             iBrushItemFg = New Pen(RwDisplayGreen).Brush
                         Else
                             iBrushItemFg = New Pen(RwDisplayRed).Brush
@@ -1626,7 +1626,7 @@ Public Class IconListControl
                     Else
                         iBrushItemFg = New Pen(RwDisplayGreen).Brush
                     End If
-                ElseIf m_iRwListType = 2 And bIsAutoTitle And bIsEmptyFolder Or bIsEventNote And sDur > m_sRwOKShort Then
+                ElseIf m_iRwListType = LIST_TYPE_PLAY And bIsAutoTitle And bIsEmptyFolder Or bIsEventNote And sDur > m_sRwOKShort Then
                     iBrushItemFg = Brushes.Yellow
                 Else
                     iBrushItemFg = New Pen(RwDisplayGreen).Brush
@@ -1647,14 +1647,14 @@ Public Class IconListControl
             ElseIf bHasLayers Then
                 iBrushItemFg = Brushes.LightCoral
                 bmpIcon = m_bmpText(iAuto)
-            ElseIf m_bRwEventRecorder And iType = 3 Then
+            ElseIf m_bRwEventRecorder And iType = ITEM_TYPE_INPUT Then
                 iBrushItemFg = Brushes.Red
                 bmpIcon = m_bmpText(iAuto)
             Else
-                If Not (m_iRwListType = 1) And (bIsLiveInput Or sDur >= "00:02:03;00") Then
+                If Not (m_iRwListType = LIST_TYPE_FILE) And (bIsLiveInput Or sDur >= STC_SEGMENT_DURATION_MIN) Then
                     iBrushItemFg = New Pen(RwDisplayLightBlue).Brush
                 End If
-                If Not (m_iRwListType = 1) And bIsSatellite Then
+                If Not (m_iRwListType = LIST_TYPE_FILE) And bIsSatellite Then
                     iBrushItemFg = New Pen(RwDisplayLightYellow).Brush
                 End If
                 bmpIcon = m_bmpText(iAuto)
@@ -1707,7 +1707,7 @@ Public Class IconListControl
 
         ' Icon view, except for list type 4, draws the picture area and three text lines, then
         ' returns before the detail-row code.
-        If Not (m_iRwView = 1) And Not (m_iRwListType = 4) Then
+        If Not (m_iRwView = 1) And Not (m_iRwListType = LIST_TYPE_REC) Then
             bmIcon = Nothing
             If bIsFolder Then
                 Try
@@ -1805,18 +1805,18 @@ Public Class IconListControl
         Dim sf2 As StringFormat = New StringFormat
         ' List types 1 and 2 need at least two column entries, and type 2 needs three. Each entry
         ' supplies its width at index 2 and its StringAlignment value at index 3.
-        If m_iRwListType = 1 Or m_iRwListType = 2 Then
-            alHeader = m_alRwColumns(0)
-            iTextSize = CInt(alHeader(2))
-            iTextAlign = CInt(alHeader(3))
+        If m_iRwListType = LIST_TYPE_FILE Or m_iRwListType = LIST_TYPE_PLAY Then
+            alHeader = m_alRwColumns(IL_COLUMN_FILENAME)
+            iTextSize = CInt(alHeader(IL_COLUMN_DATA_WIDTH))
+            iTextAlign = CInt(alHeader(IL_COLUMN_DATA_ALIGN))
 
-            If m_iRwListType = 2 Then
+            If m_iRwListType = LIST_TYPE_PLAY Then
                 ' In list type 2 the first column starts 30 px in. For events, the large start
                 ' time is drawn first and the title then uses what is left.
                 iItemX = iItemX + IL_TEXT_SIZE_Y_TOUCH
                 iTextSize = iTextSize - IL_TEXT_SIZE_Y_TOUCH
                 If bIsEvent Then
-                    sTimecodePlus = MayShowFrames(CStr(listItem(8)), bIsEvent)
+                    sTimecodePlus = MayShowFrames(CStr(listItem(IL_ITEM_TIME)), bIsEvent)
                     esTimecodePlus = g.MeasureString(sTimecodePlus, m_fntTitleLarge)
                     usTimecodePlus = CInt(esTimecodePlus.Width) + IL_TEXT_MARGIN_X
                     sf2.Alignment = CType(iTextAlign, StringAlignment)
@@ -1839,9 +1839,9 @@ Public Class IconListControl
             ' items show it in brackets.
             If m_bRwShowLoc And Not bIsEvent And Not bIsAutoTitle Then
                 If bIsFiller Then
-                    sSubColumn = "(" & CStr(listItem(8)) & ")"
+                    sSubColumn = "(" & CStr(listItem(IL_ITEM_TIME)) & ")"
                 Else
-                    sSubColumn = CStr(listItem(8))
+                    sSubColumn = CStr(listItem(IL_ITEM_TIME))
                 End If
             ElseIf bIsTimed And Not bIsOpenEnded Then
                 sSubColumn = "(" & sDur & ")"
@@ -1850,10 +1850,10 @@ Public Class IconListControl
             Else
                 sSubColumn = sDur
             End If
-            alHeader = m_alRwColumns(1)
-            iTextSize = CInt(alHeader(2))
-            iTextAlign = CInt(alHeader(3))
-            If m_iRwListType = 2 Then
+            alHeader = m_alRwColumns(IL_COLUMN_DURATION)
+            iTextSize = CInt(alHeader(IL_COLUMN_DATA_WIDTH))
+            iTextAlign = CInt(alHeader(IL_COLUMN_DATA_ALIGN))
+            If m_iRwListType = LIST_TYPE_PLAY Then
                 If bIsEvent And cpDisplay Then
                     iTextSize = iTextSize + LARGE_EVENT_DUR_OFFSET
                 End If
@@ -1866,19 +1866,19 @@ Public Class IconListControl
             lDurAlign = iTextAlign
             iItemX = iItemX + iTextSize
             lType1 = iItemX
-            If m_iRwListType = 2 Then
-                alHeader = m_alRwColumns(2)
-                iTextSize = CInt(alHeader(2))
-                iTextAlign = CInt(alHeader(3))
+            If m_iRwListType = LIST_TYPE_PLAY Then
+                alHeader = m_alRwColumns(IL_COLUMN_FX)
+                iTextSize = CInt(alHeader(IL_COLUMN_DATA_WIDTH))
+                iTextAlign = CInt(alHeader(IL_COLUMN_DATA_ALIGN))
                 ' The badge strip starts at the right edge of column 2 (less 7 px). Each badge
                 ' that is drawn moves iItemX left by its width plus IL_FX_MARGIN, so badges stack
                 ' right to left in the order of the blocks below.
                 iItemX = iItemX + (iTextSize - 7)
-                If iType = 1 And bIsFile Then
-                    sTextPack = CStr(listItem(28))
-                    If CStr(listItem(29)) = "FORMAT" Then
-                        If sTextPack <> "SNIPE" Then
-                            sAudio = CStr(listItem(35))
+                If iType = ITEM_TYPE_MEDIA And bIsFile Then
+                    sTextPack = CStr(listItem(IL_ITEM_FORMAT))
+                    If CStr(listItem(IL_ITEM_NOTE)) = ITEM_NOTE_FORMAT Then
+                        If sTextPack <> ITEM_NOTE_SNIPE Then
+                            sAudio = CStr(listItem(IL_ITEM_AUDIORATE))
                             ' A sample rate of 48000, -1 or empty shows the text pack unchanged.
                             ' Any other numeric rate is shown in kHz, so 44100 becomes "44.1 Aud".
                             ' A non-numeric value becomes "Bad Aud".
@@ -1893,19 +1893,19 @@ Public Class IconListControl
                             End If
                         End If
                     Else
-                        sTextPack = CStr(listItem(29))
+                        sTextPack = CStr(listItem(IL_ITEM_NOTE))
                     End If
                     sf2.Alignment = StringAlignment.Far
                     g.DrawString(sTextPack, m_fntTitleSmall, iBrushItemFg, _
                         iItemX, iItemY + lHeaderHeight + GetTextOffsetY(), sf2)
                     iItemX = iItemX + iTextSize
-                ElseIf iType = 4 And Not bIsFile And Not (m_sRwFiller = "") Then
+                ElseIf iType = ITEM_TYPE_EMPTY And Not bIsFile And Not (m_sRwFiller = "") Then
                     sf2.Alignment = StringAlignment.Far
                     g.DrawString(m_sRwFiller, m_fntTitleSmall, iBrushItemFg, _
                         iItemX, iItemY + lHeaderHeight + GetTextOffsetY(), sf2)
                     iItemX = iItemX + iTextSize
                 ElseIf bIsAutoTitle And bIsFile And sDur > m_sRwOKLong Then
-                    If sTimecode = "<< EVENT LONG - FLOW SHOW >>" Then
+                    If sTimecode = EVENT_FLOW_NAME Then
                         sf2.Alignment = StringAlignment.Far
                         g.DrawString("FLOW", m_fntTitleSmall, iBrushItemFg, _
                             iItemX, iItemY + lHeaderHeight + GetTextOffsetY(), sf2)
@@ -1942,19 +1942,19 @@ Public Class IconListControl
                         End If
                     End If
                     If bIsShowFolder Then
-                        If iType = 7 Then
+                        If iType = ITEM_TYPE_FOLDER Then
                             If Not IsNothing(m_pngIconNormal) Then
                                 iItemX = iItemX - (m_pngIconNormal.Width + IL_FX_MARGIN)
                                 g.DrawImage(m_pngIconNormal, _
                                     iItemX, iItemY + lHeaderHeight + GetFxIconOffsetY(), m_pngIconNormal.Width, m_pngIconNormal.Height)
                             End If
-                        ElseIf iType = 8 Then
+                        ElseIf iType = ITEM_TYPE_ROS Then
                             If Not IsNothing(m_pngIconRos) Then
                                 iItemX = iItemX - (m_pngIconRos.Width + IL_FX_MARGIN)
                                 g.DrawImage(m_pngIconRos, _
                                     iItemX, iItemY + lHeaderHeight + GetFxIconOffsetY(), m_pngIconRos.Width, m_pngIconRos.Height)
                             End If
-                        ElseIf iType = 9 Then
+                        ElseIf iType = ITEM_TYPE_SLIDESHOW Then
                             If Not IsNothing(m_pngIconSlideshow) Then
                                 iItemX = iItemX - (m_pngIconSlideshow.Width + IL_FX_MARGIN)
                                 g.DrawImage(m_pngIconSlideshow, _
@@ -2014,7 +2014,7 @@ Public Class IconListControl
                              iItemX, iItemY + lHeaderHeight + GetFxIconOffsetY(), m_pngIconLiveInput.Width, m_pngIconLiveInput.Height)
                         End If
                     End If
-                    If iType = 1 And bIsSatellite Then
+                    If iType = ITEM_TYPE_MEDIA And bIsSatellite Then
                         If Not IsNothing(m_pngIconRemote) Then
                             iItemX = iItemX - (m_pngIconRemote.Width + IL_FX_MARGIN)
                             g.DrawImage(m_pngIconRemote, _
@@ -2037,19 +2037,19 @@ Public Class IconListControl
                             End If
                         End If
                     End If
-                    If CInt(listItem(25)) = 8 Then
+                    If CInt(listItem(IL_ITEM_TRIGTYPE)) = TRIG_TYPE_MANUAL Then
                         If Not IsNothing(m_pngIconManualTrigger) Then
                             iItemX = iItemX - (m_pngIconManualTrigger.Width + IL_FX_MARGIN)
                             g.DrawImage(m_pngIconManualTrigger, _
                              iItemX, iItemY + lHeaderHeight + GetFxIconOffsetY(), m_pngIconManualTrigger.Width, m_pngIconManualTrigger.Height)
                         End If
-                    ElseIf CInt(listItem(25)) = 9 Then
+                    ElseIf CInt(listItem(IL_ITEM_TRIGTYPE)) = TRIG_TYPE_GPI Then
                         If Not IsNothing(m_pngIconGpi) Then
                             iItemX = iItemX - (m_pngIconGpi.Width + IL_FX_MARGIN)
                             g.DrawImage(m_pngIconGpi, _
                              iItemX, iItemY + lHeaderHeight + GetFxIconOffsetY(), m_pngIconGpi.Width, m_pngIconGpi.Height)
                         End If
-                    ElseIf CInt(listItem(25)) = 10 Then
+                    ElseIf CInt(listItem(IL_ITEM_TRIGTYPE)) = TRIG_TYPE_DTMF Then
                         If Not IsNothing(m_pngIconDtmf) Then
                             iItemX = iItemX - (m_pngIconDtmf.Width + IL_FX_MARGIN)
                             g.DrawImage(m_pngIconDtmf, _
@@ -2108,11 +2108,11 @@ Public Class IconListControl
                      iItemX, iItemY + lHeaderHeight + GetFxIconOffsetY(), m_pngIconFolder.Width, m_pngIconFolder.Height)
                 End If
             Else
-                sTextPack = CStr(listItem(28))
-                If iType = 1 And bIsFile Then
-                    If CStr(listItem(29)) = "FORMAT" Then
-                        If sTextPack <> "SNIPE" Then
-                            sAudio = CStr(listItem(35))
+                sTextPack = CStr(listItem(IL_ITEM_FORMAT))
+                If iType = ITEM_TYPE_MEDIA And bIsFile Then
+                    If CStr(listItem(IL_ITEM_NOTE)) = ITEM_NOTE_FORMAT Then
+                        If sTextPack <> ITEM_NOTE_SNIPE Then
+                            sAudio = CStr(listItem(IL_ITEM_AUDIORATE))
                             If sAudio <> "48000" And _
                                 sAudio <> "-1" And _
                                 sAudio <> "" Then
@@ -2124,7 +2124,7 @@ Public Class IconListControl
                             End If
                         End If
                     Else
-                        sTextPack = CStr(listItem(29))
+                        sTextPack = CStr(listItem(IL_ITEM_NOTE))
                     End If
                 End If
                 sf2.Alignment = StringAlignment.Near
@@ -2141,7 +2141,7 @@ Public Class IconListControl
                 ' HH:MM:SS;FF timecode, go through MayShowFrames. Bracketed or parenthesised
                 ' durations are longer and are printed as they are.
                 If sSubColumn.Length = IL_FX_WIDTH Then
-                    If m_iRwListType = 2 And bIsAutoTitle And bIsFile Then
+                    If m_iRwListType = LIST_TYPE_PLAY And bIsAutoTitle And bIsFile Then
                         sDispString = "+" & MayShowFrames(sSubColumn, bIsEvent)
                     Else
                         sDispString = MayShowFrames(sSubColumn, bIsEvent)
@@ -2180,9 +2180,9 @@ Public Class IconListControl
 
             ' Other list types draw the title, the location (index 8) and the detail (index 9).
             ' These need at least two column entries.
-            alHeader = m_alRwColumns(0)
-            iTextSize = CInt(alHeader(2))
-            iTextAlign = CInt(alHeader(3))
+            alHeader = m_alRwColumns(IL_COLUMN_FILENAME)
+            iTextSize = CInt(alHeader(IL_COLUMN_DATA_WIDTH))
+            iTextAlign = CInt(alHeader(IL_COLUMN_DATA_ALIGN))
 
             If Len(sTitle) Then
                 sf2.Alignment = CType(iTextAlign, StringAlignment)
@@ -2194,10 +2194,10 @@ Public Class IconListControl
             End If
             iItemX = iItemX + iTextSize
 
-            sLocation = CStr(listItem(8))
-            alHeader = m_alRwColumns(1)
-            iTextSize = CInt(alHeader(2))
-            iTextAlign = CInt(alHeader(3))
+            sLocation = CStr(listItem(IL_ITEM_TIME))
+            alHeader = m_alRwColumns(IL_COLUMN_DURATION)
+            iTextSize = CInt(alHeader(IL_COLUMN_DATA_WIDTH))
+            iTextAlign = CInt(alHeader(IL_COLUMN_DATA_ALIGN))
 
             If Len(sLocation) Then
                 sf2.Alignment = CType(iTextAlign, StringAlignment)
@@ -2209,10 +2209,10 @@ Public Class IconListControl
             End If
             iItemX = iItemX + iTextSize
 
-            sDetailed = CStr(listItem(9))
-            alHeader = m_alRwColumns(1)
-            iTextSize = CInt(alHeader(2))
-            iTextAlign = CInt(alHeader(3))
+            sDetailed = CStr(listItem(IL_ITEM_DURATION))
+            alHeader = m_alRwColumns(IL_COLUMN_DURATION)
+            iTextSize = CInt(alHeader(IL_COLUMN_DATA_WIDTH))
+            iTextAlign = CInt(alHeader(IL_COLUMN_DATA_ALIGN))
 
             If Len(sDetailed) Then                
                 sf2.Alignment = CType(iTextAlign, StringAlignment)
@@ -2274,15 +2274,15 @@ Public Class IconListControl
     Private Sub ResetColumnNames()
         Dim alHeader As ArrayList, sColumnName As String
         If m_alRwColumns.Count >= 2 Then
-            alHeader = m_alRwColumns(1)
-            sColumnName = alHeader(1)
+            alHeader = m_alRwColumns(IL_COLUMN_DURATION)
+            sColumnName = alHeader(IL_COLUMN_DATA_TITLE)
             If m_bRwShowLoc Then
                 sColumnName = "Location"
             Else
                 sColumnName = "Duration"
             End If
-            alHeader(1) = sColumnName
-            m_alRwColumns(1) = alHeader
+            alHeader(IL_COLUMN_DATA_TITLE) = sColumnName
+            m_alRwColumns(IL_COLUMN_DURATION) = alHeader
         End If
     End Sub
 
@@ -2712,7 +2712,7 @@ Public Class IconListControl
 
     Public Function GetFxIconOffsetY() As Integer
         If m_iRwTouch = 1 Then
-            If m_iRwListType = 2 Then
+            If m_iRwListType = LIST_TYPE_PLAY Then
                 Return IL_FX_OFFSET_Y_PLAYLIST
             Else
                 Return IL_FX_OFFSET_Y_TOUCH

@@ -113,16 +113,16 @@ Public Class RolloverControl
 
     Public Property Over() As Integer
         Get
-            If (m_iFlags And 1) <> 0 Then Over = 1 Else Over = 0
+            If (m_iFlags And bfOver) <> 0 Then Over = 1 Else Over = 0
         End Get
         Set(ByVal NewState As Integer)
             ' The timer start is recorded only when Over actually turns on. Repeated Over = 1
             ' calls therefore do not extend the 1000-tick window checked in tmrOver_Tick.
-            If NewState <> 0 And (m_iFlags And 32) = 0 And (m_iFlags And 1) = 0 Then
-                m_iFlags = m_iFlags Or 1
+            If NewState <> 0 And (m_iFlags And bfNoOver) = 0 And (m_iFlags And bfOver) = 0 Then
+                m_iFlags = m_iFlags Or bfOver
                 SetTimerOver()
-            ElseIf NewState = 0 And (m_iFlags And 1) <> 0 Then
-                m_iFlags = m_iFlags And Not 1
+            ElseIf NewState = 0 And (m_iFlags And bfOver) <> 0 Then
+                m_iFlags = m_iFlags And Not bfOver
                 ClearTimerOver()
             End If
             MayInvalidate()
@@ -130,20 +130,20 @@ Public Class RolloverControl
     End Property
     Public Property Down() As Integer
         Get
-            If (m_iFlags And 2) <> 0 Then Down = 1 Else Down = 0
+            If (m_iFlags And bfDown) <> 0 Then Down = 1 Else Down = 0
         End Get
         Set(ByVal NewState As Integer)
-            If NewState <> 0 And (m_iFlags And 2) = 0 Then
-                m_iFlags = m_iFlags Or 2
-            ElseIf NewState = 0 And (m_iFlags And 2) <> 0 Then
-                m_iFlags = m_iFlags And Not 2
+            If NewState <> 0 And (m_iFlags And bfDown) = 0 Then
+                m_iFlags = m_iFlags Or bfDown
+            ElseIf NewState = 0 And (m_iFlags And bfDown) <> 0 Then
+                m_iFlags = m_iFlags And Not bfDown
             End If
             MayInvalidate()
         End Set
     End Property
     Public Property Disabled() As Integer
         Get
-            If (m_iFlags And 4) <> 0 Then
+            If (m_iFlags And bfDisabled) <> 0 Then
                 Disabled = 1
             Else
                 Disabled = 0
@@ -151,9 +151,9 @@ Public Class RolloverControl
         End Get
         Set(ByVal NewState As Integer)
             If NewState <> 0 Then
-                m_iFlags = m_iFlags Or 4
+                m_iFlags = m_iFlags Or bfDisabled
             Else
-                m_iFlags = m_iFlags And Not 4
+                m_iFlags = m_iFlags And Not bfDisabled
             End If
             MayInvalidate()
         End Set
@@ -161,7 +161,7 @@ Public Class RolloverControl
 
     Public Property Value() As Integer
         Get
-            If (m_iFlags And 8) <> 0 Then
+            If (m_iFlags And bfOn) <> 0 Then
                 Value = 1
             Else
                 Value = 0
@@ -169,9 +169,9 @@ Public Class RolloverControl
         End Get
         Set(ByVal NewState As Integer)
             If NewState <> 0 Then
-                m_iFlags = m_iFlags Or 8
+                m_iFlags = m_iFlags Or bfOn
             Else
-                m_iFlags = m_iFlags And Not 8
+                m_iFlags = m_iFlags And Not bfOn
             End If
             MayInvalidate()
         End Set
@@ -613,10 +613,9 @@ Public Class RolloverControl
         Dim iState As Integer
         Dim blnHaveBitmap As Boolean
         Dim rectBounds As Rectangle 'get the area we need to draw the text
-        Dim strTitle As String
 
         'Get control flags in current state
-        blnValue = (m_iFlags And 8) <> 0
+        blnValue = (m_iFlags And bfOn) <> 0
 
         'Compute new state for image display
         m_iState = ButtonFlagsToState(m_iFlags)
@@ -741,8 +740,6 @@ Public Class RolloverControl
         Dim XTextAlign As Integer
         Dim iLines As Integer
         Dim fLines() As String
-        Dim blnTxtOnOrBottom As Boolean
-        Dim fNewFont As Font
 
         ReDim fLines(9)
         i = 0 : iFrom = 0
@@ -757,7 +754,7 @@ Public Class RolloverControl
         End If
 
 
-        blnIsOn = ((m_iFlags And 8) <> 0)
+        blnIsOn = ((m_iFlags And bfOn) <> 0)
         ' Color precedence: a box below the top edge always uses the bottom color, then the value
         ' bit selects the on color, then state 3 selects the disabled color, and everything else
         ' uses the off color.
@@ -765,7 +762,7 @@ Public Class RolloverControl
             brushText = (New System.Drawing.Pen(m_oRwTextBottomColor)).Brush
         ElseIf blnIsOn Then
             brushText = (New System.Drawing.Pen(m_oRwTextOnColor)).Brush
-        ElseIf (state = 3) Then
+        ElseIf (state = bsDisabled) Then
             brushText = (New System.Drawing.Pen(m_oRwTextDisabledColor)).Brush
         Else
             brushText = (New System.Drawing.Pen(m_oRwTextOffColor)).Brush
@@ -983,42 +980,42 @@ Public Class RolloverControl
     ''' bit is set, and 6 is never returned.
     ''' </summary>
     Public Function ButtonFlagsToState(ByRef flags As Integer) As Integer
-        If (flags And 8) <> 0 Then
+        If (flags And bfOn) <> 0 Then
             'Does this button have a three-state representation?
             '--------------------------------------------------------
-            If (flags And 4) <> 0 Then
+            If (flags And bfDisabled) <> 0 Then
                 'Disabled-on
                 '-----------
                 ButtonFlagsToState = 7
-            ElseIf (flags And 1) <> 0 Then
+            ElseIf (flags And bfOver) <> 0 Then
                 'Mouse-over-on
                 '-------------
-                ButtonFlagsToState = 5
+                ButtonFlagsToState = bsOnOver
             Else
                 'Mouse out-on
                 '------------
-                ButtonFlagsToState = 4
+                ButtonFlagsToState = bsOn
 
             End If
         Else
             'Button is vertical state
             '-------------------------
-            If (flags And 4) <> 0 Then
+            If (flags And bfDisabled) <> 0 Then
                 'Disabled-off
                 '------------
-                ButtonFlagsToState = 3
-            ElseIf (flags And 2) <> 0 Then
+                ButtonFlagsToState = bsDisabled
+            ElseIf (flags And bfDown) <> 0 Then
                 'Clicked
                 '-------
-                ButtonFlagsToState = 2
-            ElseIf (flags And 1) <> 0 Then
+                ButtonFlagsToState = bsDown
+            ElseIf (flags And bfOver) <> 0 Then
                 'Mouseover
                 '---------
-                ButtonFlagsToState = 1
+                ButtonFlagsToState = bsOver
             Else
                 'idle
                 '----
-                ButtonFlagsToState = 0
+                ButtonFlagsToState = bsOff
             End If
         End If
     End Function

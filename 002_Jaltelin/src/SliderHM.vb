@@ -249,11 +249,11 @@ Public Class SliderHM
         If Not Me.Enabled Then
             Exit Sub
         End If
-        ClickMode = 1
+        ClickMode = cmSingle
         ' Only presses strictly inside rows 1..21 start a scroll. Row 0 and the extra rows of a
         ' control taller than 22 leave ClickMode at 1.
         If e.Y > 0 And e.Y < SHM_PANEL_SIZE_Y_MIN Then
-            ClickMode = 3
+            ClickMode = cmButton
             ScrollMouseDown(e)
         End If
     End Sub
@@ -275,28 +275,28 @@ Public Class SliderHM
         ' Where the thumb and a trim marker overlap, the upper half of the control picks the thumb
         ' and the lower half picks the marker.
         If (blnThumbClicked And (blnMouseIsTop Or Not blnTrimItemClicked)) Then
-            m_iClickScrollArea = 3
+            m_iClickScrollArea = ScrollArea.Thumb
             ThumbOffsetX = e.X - m_lThumbLeft
         ElseIf ((blnTrimInClicked And (Not blnMouseIsTop Or Not blnThumbClicked))) Then
             ' A locked trim marker cannot be dragged. The area stays 0, so the press moves nothing
             ' until release.
             If Not m_bTrimLocked Then
-                m_iClickScrollArea = 4
+                m_iClickScrollArea = ScrollArea.TrimIn
                 TrimInOffsetX = e.X - m_lTrimInLeft
             End If
         ElseIf (blnTrimOutClicked And (Not blnMouseIsTop Or Not blnThumbClicked)) Then
             If Not m_bTrimLocked Then
-                m_iClickScrollArea = 5
+                m_iClickScrollArea = ScrollArea.TrimOut
                 TrimOutOffsetX = e.X - m_lTrimOutLeft
             End If
         Else
             ' Both branches pass -1, which makes ScrollButtonIncrement use the area just stored.
             ' The first page step happens at once and arms the repeat timer.
             If e.X < m_lThumbLeft Then
-                m_iClickScrollArea = 2
+                m_iClickScrollArea = ScrollArea.UpPage
                 ScrollButtonIncrement(-1)
             Else
-                m_iClickScrollArea = 6
+                m_iClickScrollArea = ScrollArea.DownPage
                 ScrollButtonIncrement(-1)
             End If
         End If
@@ -308,13 +308,13 @@ Public Class SliderHM
     Private Sub SliderHM_MouseMove(sender As Object, e As MouseEventArgs) Handles MyBase.MouseMove
         If Not Me.Enabled Then
             Exit Sub
-        ElseIf ClickMode = 3 And m_iClickScrollArea = 3 Then
+        ElseIf ClickMode = cmButton And m_iClickScrollArea = ScrollArea.Thumb Then
             ScrollThumbIncrement(e.X)
-        ElseIf ClickMode = 3 And m_iClickScrollArea = 4 Then
+        ElseIf ClickMode = cmButton And m_iClickScrollArea = ScrollArea.TrimIn Then
             ScrollThumbIncrement(e.X)
-        ElseIf ClickMode = 3 And m_iClickScrollArea = 5 Then
+        ElseIf ClickMode = cmButton And m_iClickScrollArea = ScrollArea.TrimOut Then
             ScrollThumbIncrement(e.X)
-        ElseIf ClickMode = 0 Then
+        ElseIf ClickMode = cmNone Then
         End If
     End Sub
 
@@ -325,15 +325,15 @@ Public Class SliderHM
     Private Sub SliderHM_MouseUp(sender As Object, e As MouseEventArgs) Handles MyBase.MouseUp
         tmrRepeat.Enabled = False
         If Not Me.Enabled Then
-            ClickMode = 0
-            m_iClickScrollArea = 0
+            ClickMode = cmNone
+            m_iClickScrollArea = ScrollArea.None
             Exit Sub
         End If
         RaiseEvent Click(Me, Nothing)
         RaiseEvent Scroll(Me, Nothing)
         RaiseEvent Change(Me, Nothing)
-        ClickMode = 0
-        m_iClickScrollArea = 0
+        ClickMode = cmNone
+        m_iClickScrollArea = ScrollArea.None
     End Sub
 
     ''' <summary>
@@ -344,7 +344,7 @@ Public Class SliderHM
     Private Sub tmrRepeat_Tick(sender As Object, e As EventArgs) Handles tmrRepeat.Tick
         tmrRepeat.Enabled = False
         tmrRepeat.Interval = IL_SCROLL_TIME_LOOP
-        If ClickMode = 3 And m_iClickScrollArea <> 3 Then
+        If ClickMode = cmButton And m_iClickScrollArea <> ScrollArea.Thumb Then
             ScrollButtonIncrement()
         End If
     End Sub
@@ -362,7 +362,7 @@ Public Class SliderHM
             iActiveScrollArea = iScrollArea
         End If
         Select Case iActiveScrollArea
-            Case 2
+            Case ScrollArea.UpPage
                 If m_lValue > m_lMin Then
                     m_lValue -= m_lLargeChange
                     If m_lValue < m_lMin Then
@@ -373,7 +373,7 @@ Public Class SliderHM
                 Else
                     tmrRepeat.Enabled = False
                 End If
-            Case 6
+            Case ScrollArea.DownPage
                 If m_lValue < m_lMax Then
                     m_lValue += m_lLargeChange
                     If m_lValue > m_lMax Then
@@ -398,7 +398,7 @@ Public Class SliderHM
     ''' value.
     ''' </summary>
     Private Sub ScrollThumbIncrement(mouseX As Integer)
-        If m_iClickScrollArea = 3 Then
+        If m_iClickScrollArea = ScrollArea.Thumb Then
             m_lThumbLeft = mouseX - ThumbOffsetX
             If m_lThumbLeft < 0 Then
                 m_lThumbLeft = 0
@@ -407,7 +407,7 @@ Public Class SliderHM
                 m_lThumbLeft = (Me.Width - SHM_THUMB_SIZE_X)
             End If
             m_lValue = ThumbToValue(m_lThumbLeft, "Thumb")
-        ElseIf m_iClickScrollArea = 4 Then
+        ElseIf m_iClickScrollArea = ScrollArea.TrimIn Then
             m_lTrimInLeft = mouseX - TrimInOffsetX
             If m_lTrimInLeft < 0 Then
                 m_lTrimInLeft = 0
@@ -422,7 +422,7 @@ Public Class SliderHM
                 m_lTrimIn = (m_lTrimOut - 1)
                 m_lTrimInLeft = ValueToThumb(m_lTrimIn, "TrimIn Clip to TrimOut - 1")
             End If
-        ElseIf m_iClickScrollArea = 5 Then
+        ElseIf m_iClickScrollArea = ScrollArea.TrimOut Then
             m_lTrimOutLeft = mouseX - TrimOutOffsetX
             If m_lTrimOutLeft < 0 Then
                 m_lTrimOutLeft = 0

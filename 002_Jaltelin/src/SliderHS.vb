@@ -164,14 +164,14 @@ Public Class SliderHS
             Return
         End If
 
-        ClickMode = 1
+        ClickMode = cmSingle
 
         ' ommit shift check, shift button may be pressed while scrolling.
 
         'If user clicks within edge then we will detect scrollarea and increment
         'Either "LargeChange" or we begin slider scrolling
         If (e.Y > 0 And e.Y < SHS_PANEL_SIZE_Y) Then
-            ClickMode = 3
+            ClickMode = cmButton
             ScrollMouseDown(e)
         End If
 
@@ -189,17 +189,17 @@ Public Class SliderHS
         ' and on the thumb starts a drag. ClickScrollArea is set before each call because the -1
         ' argument makes ScrollButtonIncrement read it.
         If (e.X < m_lThumbLeft) Then
-            Me.ClickScrollArea = 2
+            Me.ClickScrollArea = ScrollArea.UpPage
             Call Me.ScrollButtonIncrement(-1)
 
         ElseIf (e.X < m_lThumbLeft + SHS_THUMB_SIZE_X) Then
-            Me.ClickScrollArea = 3
+            Me.ClickScrollArea = ScrollArea.Thumb
             ' Keeps the grab point inside the thumb so the thumb does not jump to the cursor when
             ' dragging starts.
             ThumbOffsetX = e.X - m_lThumbLeft
 
         Else
-            Me.ClickScrollArea = 6
+            Me.ClickScrollArea = ScrollArea.DownPage
             Call Me.ScrollButtonIncrement(-1)
         End If
 
@@ -211,10 +211,10 @@ Public Class SliderHS
             Return
         End If
 
-        If ClickMode = 3 And ClickScrollArea = 3 Then
+        If ClickMode = cmButton And ClickScrollArea = ScrollArea.Thumb Then
             Me.ScrollThumbIncrement(e.X)
 
-        ElseIf ClickMode <> 0 Then
+        ElseIf ClickMode <> cmNone Then
             Return
 
         End If
@@ -227,8 +227,8 @@ Public Class SliderHS
         Me.tmrRepeat.Enabled = False
 
         If Not Me.Enabled Then
-            Me.ClickMode = 0
-            Me.ClickScrollArea = 0
+            Me.ClickMode = cmNone
+            Me.ClickScrollArea = ScrollArea.None
             Return
         End If
 
@@ -240,8 +240,8 @@ Public Class SliderHS
 
         RaiseEvent Change(Me, Nothing)
 
-        Me.ClickMode = 0
-        Me.ClickScrollArea = 0
+        Me.ClickMode = cmNone
+        Me.ClickScrollArea = ScrollArea.None
     End Sub
 
     Private Sub tmrRepeat_Tick(sender As Object, e As EventArgs) Handles tmrRepeat.Tick
@@ -252,7 +252,7 @@ Public Class SliderHS
 
         tmrRepeat.Interval = IL_SCROLL_TIME_LOOP
 
-        If ClickMode = 3 And ClickScrollArea <> 3 Then
+        If ClickMode = cmButton And ClickScrollArea <> ScrollArea.Thumb Then
             ScrollButtonIncrement()
         End If
     End Sub
@@ -268,7 +268,7 @@ Public Class SliderHS
 
         Select Case iScrollAreaCall
 
-            Case 2 'Click left arrow
+            Case ScrollArea.UpPage 'Click left arrow
                 ' Pages by LargeChange and clamps at Min. Once Value reaches Min, the timer stays
                 ' off.
                 If m_lValue > m_lMin Then
@@ -283,7 +283,7 @@ Public Class SliderHS
 
                 End If
 
-            Case 6 'Click right arrow
+            Case ScrollArea.DownPage 'Click right arrow
 
                 ' Pages by LargeChange and clamps at Max. Once Value reaches Max, the timer stays
                 ' off.

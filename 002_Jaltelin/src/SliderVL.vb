@@ -81,9 +81,9 @@ Public Class SliderVL
 
         ' Any press sets mode 1. Mode 3, which paging and dragging require, needs scrolling
         ' enabled and X between 7 and 42.
-        ClickMode = 1
+        ClickMode = cmSingle
         If m_bRwScrollEnabled And e.X > SVL_THUMB_OFFSET_X And e.X < SVL_PANEL_SIZE_X Then
-            ClickMode = 3
+            ClickMode = cmButton
             ScrollMouseDown(e)
         End If
 
@@ -96,18 +96,18 @@ Public Class SliderVL
         ' Areas follow the thumb top: above it is 2, the 62 pixel thumb is 3, below it is 6.
         If e.Y < m_lRwScrollThumbTop Then
             '//above thumb, scroll up
-            ClickScrollArea = 2
+            ClickScrollArea = ScrollArea.UpPage
             ScrollButtonIncrement(-1)
 
         ElseIf e.Y < m_lRwScrollThumbTop + SVL_THUMB_SIZE_Y Then
             '//on thumb
-            ClickScrollArea = 3
+            ClickScrollArea = ScrollArea.Thumb
             ' Grab offset inside the thumb, used by ScrollThumbIncrement while dragging.
             ThumbOffsetY = e.Y - m_lRwScrollThumbTop
 
         Else
             '//below thumb, scroll down
-            ClickScrollArea = 6
+            ClickScrollArea = ScrollArea.DownPage
             ScrollButtonIncrement(-1)
         End If
 
@@ -118,7 +118,7 @@ Public Class SliderVL
             Return
         End If
 
-        If ClickMode = 3 And ClickScrollArea = 3 Then
+        If ClickMode = cmButton And ClickScrollArea = ScrollArea.Thumb Then
             ScrollThumbIncrement(e.Y)
         End If
 
@@ -130,8 +130,8 @@ Public Class SliderVL
         tmrRepeat.Enabled = False
 
         If Not Me.Enabled Then
-            ClickMode = 0
-            ClickScrollArea = 0
+            ClickMode = cmNone
+            ClickScrollArea = ScrollArea.None
             Return
         End If
 
@@ -141,8 +141,8 @@ Public Class SliderVL
         RaiseEvent Scroll(Me, Nothing)
         RaiseEvent Change(Me, Nothing)
 
-        ClickMode = 0
-        ClickScrollArea = 0
+        ClickMode = cmNone
+        ClickScrollArea = ScrollArea.None
 
     End Sub
 
@@ -155,7 +155,7 @@ Public Class SliderVL
         tmrRepeat.Enabled = False
         tmrRepeat.Interval = IL_SCROLL_TIME_LOOP
 
-        If ClickMode = 3 And ClickScrollArea <> 3 Then
+        If ClickMode = cmButton And ClickScrollArea <> ScrollArea.Thumb Then
             ScrollButtonIncrement(-1)
         End If
     End Sub
@@ -173,7 +173,7 @@ Public Class SliderVL
 
         Select Case iScrollAreaLocal
 
-            Case 6 '//scroll area below thumb, where Min is drawn
+            Case ScrollArea.DownPage '//scroll area below thumb, where Min is drawn
                 ' Steps toward Min by LargeChange, clamped at Min. With LargeChange 0 the value
                 ' never moves, yet the timer keeps restarting until release.
                 If m_lRwScrollValue > m_lRwScrollMin Then
@@ -187,7 +187,7 @@ Public Class SliderVL
                     tmrRepeat.Enabled = False
                 End If
 
-            Case 2 '//scroll area above thumb, where Max is drawn
+            Case ScrollArea.UpPage '//scroll area above thumb, where Max is drawn
                 ' Steps toward Max by LargeChange, clamped at Max.
                 If m_lRwScrollValue < m_lRwScrollMax Then
                     m_lRwScrollValue = m_lRwScrollValue + m_lRwScrollLargeChange

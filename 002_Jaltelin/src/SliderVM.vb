@@ -88,12 +88,12 @@ Public Class SliderVM
             Return
         End If
 
-        ClickMode = 1
+        ClickMode = cmSingle
 
         ' Only presses strictly between x 2 and 28, and only while RwScrollEnabled is set, start a
         ' scroll. Other presses leave ClickMode at 1, which MouseMove ignores.
         If m_bRwScrollEnabled And (e.X > SVM_THUMB_OFFSET_X) And (e.X < SVM_PANEL_SIZE_X) Then
-            ClickMode = 3
+            ClickMode = cmButton
             ScrollMouseDown(e)
         End If
     End Sub
@@ -103,16 +103,16 @@ Public Class SliderVM
         ' A press above the thumb is area 2, a press on the thumb is area 3 (drag), and a press
         ' below it is area 6.
         If e.Y < m_lRwScrollThumbTop Then
-            ClickScrollArea = 2
+            ClickScrollArea = ScrollArea.UpPage
             ScrollButtonIncrement(-1)
 
         ElseIf e.Y < m_lRwScrollThumbTop + SVM_THUMB_SIZE_Y Then
-            ClickScrollArea = 3
+            ClickScrollArea = ScrollArea.Thumb
             ' Keep the grab point under the cursor so the thumb does not jump to the pointer when
             ' dragging starts.
             ThumbOffsetY = e.Y - m_lRwScrollThumbTop
         Else
-            ClickScrollArea = 6
+            ClickScrollArea = ScrollArea.DownPage
             ScrollButtonIncrement(-1)
         End If
     End Sub
@@ -121,9 +121,9 @@ Public Class SliderVM
             Return
         End If
 
-        If (ClickMode = 3 And ClickScrollArea = 3) Then
+        If (ClickMode = cmButton And ClickScrollArea = ScrollArea.Thumb) Then
             ScrollThumbIncrement(e.Y)
-        ElseIf ClickMode = 0 Then
+        ElseIf ClickMode = cmNone Then
         End If
     End Sub
     Private Sub SliderVM_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
@@ -132,8 +132,8 @@ Public Class SliderVM
         tmrRepeat.Enabled = False
 
         If Not Me.Enabled Then
-            ClickMode = 0
-            ClickScrollArea = 0
+            ClickMode = cmNone
+            ClickScrollArea = ScrollArea.None
             Return
         End If
 
@@ -143,8 +143,8 @@ Public Class SliderVM
         RaiseEvent Scroll(Me, Nothing)
         RaiseEvent Change(Me, Nothing)
 
-        ClickMode = 0
-        ClickScrollArea = 0
+        ClickMode = cmNone
+        ClickScrollArea = ScrollArea.None
     End Sub
     Private Sub tmrRepeat_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrRepeat.Tick
         ' The tick turns the timer off, and ScrollButtonIncrement turns it back on only while the
@@ -152,7 +152,7 @@ Public Class SliderVM
         tmrRepeat.Enabled = False
         tmrRepeat.Interval = IL_SCROLL_TIME_LOOP
 
-        If ClickMode = 3 And Not (ClickScrollArea = 3) Then                      ' A button is down
+        If ClickMode = cmButton And Not (ClickScrollArea = ScrollArea.Thumb) Then                      ' A button is down
             ScrollButtonIncrement(-1)
         End If
     End Sub
@@ -167,7 +167,7 @@ Public Class SliderVM
         If i = -1 Then i = ClickScrollArea
 
         Select Case i
-            Case 6
+            Case ScrollArea.DownPage
                 If m_lRwScrollValue > m_lRwScrollMin Then
                     m_lRwScrollValue = m_lRwScrollValue - m_lRwScrollLargeChange
                     If m_lRwScrollValue < m_lRwScrollMin Then m_lRwScrollValue = m_lRwScrollMin
@@ -177,7 +177,7 @@ Public Class SliderVM
                     tmrRepeat.Enabled = False
                 End If
 
-            Case 2
+            Case ScrollArea.UpPage
                 If m_lRwScrollValue < m_lRwScrollMax Then
                     m_lRwScrollValue = m_lRwScrollValue + m_lRwScrollLargeChange
                     If m_lRwScrollValue > m_lRwScrollMax Then m_lRwScrollValue = m_lRwScrollMax

@@ -594,7 +594,6 @@ Module modCtlDefs
     'Determines if a Media File is valid
     Public Function IsMediaFileValid(ByVal sPath As String) As Boolean
         Dim bValid As Boolean
-        Dim bExists As Boolean
         Dim bISize As Boolean
         Dim sFmt As String
         If (File.Exists(sPath)) Then
