@@ -108,7 +108,7 @@ Public Class DialogOptions
   End Sub
 
 
-  Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
+  Private Sub btnWatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
                                                                                             btnWatch.Click
     ' A missing or empty path keeps the shared dialog's last browsed folder as the start point.
     If System.IO.Directory.Exists(txtboxWatch.Text) Then

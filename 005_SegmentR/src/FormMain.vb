@@ -4,7 +4,6 @@ Imports System.Security.AccessControl
 Imports System.Threading
 Imports System.Math
 Imports System.ComponentModel
-Imports modControls
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class FormMain

@@ -594,11 +594,11 @@ Partial Public Class FormMain
         ' skipped. This leaves the field's text alone while it is being edited.
         If PanelTextFocus And AxVRDEditOCX1.NavigationIsVideoLoaded Then Exit Sub
         If PanelTextFocus Or (Not AxVRDEditOCX1.NavigationIsVideoLoaded) Then
-            tmCurrent.Text = "––:––:––;––"
-            tmDuration.Text = "––:––:––;––"
-            tmIn.Text = "––:––:––;––"
-            tmOut.Text = "––:––:––;––"
-            tmTotal.Text = "––:––:––;––"
+            tmCurrent.Text = TC_DASHES
+            tmDuration.Text = TC_DASHES
+            tmIn.Text = TC_DASHES
+            tmOut.Text = TC_DASHES
+            tmTotal.Text = TC_DASHES
             If Not AxVRDEditOCX1.NavigationIsVideoLoaded Then
                 rolSaveSeg.RwPath = appFolder & "Resource\SegmentControls\AddSegment"
                 rolSaveSeg.Disabled = 0

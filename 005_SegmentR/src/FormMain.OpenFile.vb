@@ -1,6 +1,5 @@
 Imports System.IO
 Imports SegmentR.modLoadSave
-Imports SegmentR.modEvents
 Imports Jaltelin
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form

@@ -25,7 +25,6 @@ Partial Public Class FormMain
                 Dim intNumOfSeg As Integer = AxVRDEditOCX1.CutListGetCount()
                 Dim strMPEGXML(), strExtension(), strProfileName(), strFilterExt, strExt As String
                 Dim nMpegProfile As Integer
-                Dim intCutIndex As Integer
                 Dim strName As String
                 nMpegProfile = AxVRDEditOCX1.ProfilesGetCount()
 
@@ -201,7 +200,6 @@ Partial Public Class FormMain
             Dim intNumOfSeg As Integer = AxVRDEditOCX1.CutListGetCount()
             Dim strMPEGXML(), strExtension(), strProfileName(), strFilterExt, strExt As String
             Dim nMpegProfile As Integer
-            Dim intCutIndex As Integer
             Dim strName As String
             nMpegProfile = AxVRDEditOCX1.ProfilesGetCount()
 
