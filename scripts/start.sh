@@ -6,7 +6,7 @@ cd "$(dirname "$0")/.."
 [ -f "bin/SegmentR PRO.exe" ] || dotnet build SegmentR.slnx -nologo -v q
 data="${XDG_DATA_HOME:-$HOME/.local/share}/JALTELIN/SegmentR/Resource"
 mkdir -p "$data/Temp"
-cp -n 005_SegmentR/Resource/*.pdf "$data/"
+cp -n SegmentR/Resource/*.pdf "$data/"
 export MONO_IOMAP=all
 cd bin
 case "${1:-segmentr}" in
