@@ -576,7 +576,7 @@ Public Class RolloverControl
         ' background painting, MouseLeave control box) and corrects screwed up rollover 
         'state
         tmrOver.Enabled = False
-        If GetTickCount() - timerStartTicks > 1000 Then
+        If GetTickCount() - timerStartTicks > BTN_ROLLOVER_TIMEOUT Then
             Over = 0
         Else
             tmrOver.Enabled = True
